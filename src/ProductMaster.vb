@@ -59,7 +59,7 @@ Public Class ProductMaster
         If TxtProdNo.Text <> "(新規作成)" Then
             'Productマスタの更新
             objCommand.CommandText = "UPDATE ProductMaster 
-                                      SET UnitPrice = @PRICE,ProductName =@PRODUCTName, SalesTaxRateNo =@SALESTAXRATENO
+                                      SET UnitPrice = @PRICE,ProductName =@PRODUCTNAME, SalesTaxRateNo =@SALESTAXRATENO
                                       WHERE ProductNo =@PRODUCTNO"
         Else
             '新規追加の際のSQL文、
@@ -346,7 +346,7 @@ Public Class ProductMaster
 
         '税率表示
         Dim dtRate As DataRow
-        Dim taxNo As Integer
+        Dim taxNo As Long
         ' Mapping a rate back to its number only works if every rate in SalesTaxRateMaster is
         ' unique. Otherwise the last matching number is chosen.
         For Each dtRate In dTable.Select("SalesTaxRate = " & iTax.ToString)

@@ -67,6 +67,8 @@ Public Class dbCommon
     End Function
 
     Public Shared Sub dbClose()
+        ' Nothing when dbOpen found no file, and the menu closes itself.
+        If objConnect Is Nothing Then Exit Sub
         If objConnect.State = ConnectionState.Open Then
             objConnect.Close()
         End If
