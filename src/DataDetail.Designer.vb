@@ -538,6 +538,7 @@ Partial Class DataDetail
         'DtNouhinDate
         '
         Me.DtNouhinDate.CalendarFont = New System.Drawing.Font("Yu Gothic UI", 10.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.DtNouhinDate.CustomFormat = "yyyy/MM/dd"
         Me.DtNouhinDate.Font = New System.Drawing.Font("Yu Gothic UI", 10.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.DtNouhinDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DtNouhinDate.Location = New System.Drawing.Point(327, 809)
@@ -550,6 +551,7 @@ Partial Class DataDetail
         'DtPayLimit
         '
         Me.DtPayLimit.CalendarFont = New System.Drawing.Font("Yu Gothic UI", 10.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.DtPayLimit.CustomFormat = "yyyy/MM/dd"
         Me.DtPayLimit.Font = New System.Drawing.Font("Yu Gothic UI", 10.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.DtPayLimit.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DtPayLimit.Location = New System.Drawing.Point(681, 653)
@@ -562,6 +564,7 @@ Partial Class DataDetail
         'DtSeikyuDate
         '
         Me.DtSeikyuDate.CalendarFont = New System.Drawing.Font("Yu Gothic UI", 10.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.DtSeikyuDate.CustomFormat = "yyyy/MM/dd"
         Me.DtSeikyuDate.Font = New System.Drawing.Font("Yu Gothic UI", 10.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.DtSeikyuDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DtSeikyuDate.Location = New System.Drawing.Point(327, 692)

@@ -31,4 +31,50 @@ Public Class DataGridViewEx
 
         Return MyBase.ProcessDataGridViewKey(e)
     End Function
+
+    ' Mono's combo cells keep and show the chosen item's text, where Windows keeps its value and
+    ' shows its text; these keep the Windows behaviour for cells bound to a DataTable.
+    Private comboEditing As ComboBox
+
+    Protected Overrides Sub OnEditingControlShowing(e As DataGridViewEditingControlShowingEventArgs)
+        comboEditing = TryCast(e.Control, DataGridViewComboBoxEditingControl)
+        MyBase.OnEditingControlShowing(e)
+    End Sub
+
+    Protected Overrides Sub OnCellEndEdit(e As DataGridViewCellEventArgs)
+        If comboEditing IsNot Nothing AndAlso comboEditing.SelectedValue IsNot Nothing Then Me(e.ColumnIndex, e.RowIndex).Value = comboEditing.SelectedValue
+        comboEditing = Nothing
+        MyBase.OnCellEndEdit(e)
+    End Sub
+
+    ' Mono's grid inserts a cell set here in front of the one in its place, which Windows replaces;
+    ' the cell pushed aside is dropped again.
+    Default Public Overloads Property Item(columnIndex As Integer, rowIndex As Integer) As DataGridViewCell
+        Get
+            Return MyBase.Item(columnIndex, rowIndex)
+        End Get
+        Set(value As DataGridViewCell)
+            MyBase.Item(columnIndex, rowIndex) = value
+            If Rows(rowIndex).Cells.Count > Columns.Count Then Rows(rowIndex).Cells.RemoveAt(columnIndex + 1)
+        End Set
+    End Property
+
+    Default Public Overloads Property Item(columnName As String, rowIndex As Integer) As DataGridViewCell
+        Get
+            Return MyBase.Item(columnName, rowIndex)
+        End Get
+        Set(value As DataGridViewCell)
+            Me(Columns(columnName).Index, rowIndex) = value
+        End Set
+    End Property
+
+    Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
+        Dim cell As DataGridViewComboBoxCell = If(e.RowIndex < 0, Nothing, TryCast(Me(e.ColumnIndex, e.RowIndex), DataGridViewComboBoxCell))
+        Dim table As DataTable = If(cell Is Nothing, Nothing, TryCast(cell.DataSource, DataTable))
+        If table IsNot Nothing AndAlso e.Value IsNot Nothing Then
+            Dim found As DataRow = table.Rows.Cast(Of DataRow).FirstOrDefault(Function(r) r(cell.ValueMember).ToString() = e.Value.ToString())
+            If found IsNot Nothing Then e.Value = found(cell.DisplayMember)
+        End If
+        MyBase.OnCellFormatting(e)
+    End Sub
 End Class

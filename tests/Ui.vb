@@ -39,7 +39,7 @@ Public Class Ui
                              If Failure IsNot Nothing Then Throw Failure
                              Assert.True(Pending.Count = 0, "a window that the test expected did not open")
                          Catch ex As Exception
-                             err = ex
+                             err = If(Failure, ex)
                          Finally
                              Finish()
                              done.Set()
@@ -106,11 +106,19 @@ Public Class Ui
     Private Shared Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         For Each form As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).Reverse().ToList()
             If Pending.Count > 0 AndAlso Pending.Peek().Key(form) Then
+                ' Mono fires no timer again while its tick runs, so windows that the answer opens
+                ' are answered by a timer of their own.
+                Dim outer = Ticker
+                Ticker = New Windows.Forms.Timer With {.Interval = 30}
+                Ticker.Start()
                 Try
                     Pending.Dequeue().Value.Invoke(form)
                 Catch ex As Exception
                     If Failure Is Nothing Then Failure = ex
                     form.Close()
+                Finally
+                    Ticker.Dispose()
+                    Ticker = outer
                 End Try
                 Return
             ElseIf form.GetType.Name = "MessageBoxForm" Then
@@ -136,6 +144,12 @@ Public Class Ui
 
     Public Shared Sub Click(form As Control, name As String)
         Find(Of Button)(form, name).PerformClick()
+    End Sub
+
+    ''' <summary>A key on the form's focused control, seen first by the form as its KeyPreview lets it.</summary>
+    Public Shared Sub Press(form As Form, focused As Control, key As Keys)
+        form.ActiveControl = focused
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {New KeyEventArgs(key)})
     End Sub
 
     ''' <summary>Opens the form as the program does and waits until it has loaded.</summary>
