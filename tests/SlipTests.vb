@@ -42,6 +42,15 @@ Public Class SlipTests
         Ui.Click(d, "BtnUpd")
     End Sub
 
+    ''' <summary>Enters and saves a new slip on the slip screen.</summary>
+    Friend Shared Sub NewSlip(title As String)
+        Dim d As New DataDetail
+        d.SetDenpyoNo(0)
+        d.Show()
+        EnterSlip(d, title)
+        d.Close()
+    End Sub
+
     <Fact>
     Public Sub SlipWithTwoRatesIsSavedListedAndReopened()
         Ui.Run(Sub()

@@ -1,0 +1,119 @@
+Imports ClosedXML.Excel
+
+Public Class OutputTests
+    Private Shared Function Named(book As XLWorkbook, name As String) As String
+        ' ClosedXML keeps a text that reads as a date as that date.
+        Dim cell = book.Range(name).FirstCell()
+        Return If(cell.DataType = XLDataType.DateTime, cell.GetDateTime().ToString("yyyy/MM/dd"), cell.GetString())
+    End Function
+
+    ''' <summary>Checks the listed slips and presses 伝票発行; the answer works the output screen.</summary>
+    Private Shared Sub Print(view As DataView, answer As Action(Of OutputCheck))
+        For Each item As ListViewItem In Ui.Find(Of ListView)(view, "LstProdList").Items
+            item.Checked = True
+        Next
+        Ui.Expect(Of OutputCheck)(Sub(o)
+                                      answer(o)
+                                      o.Close()
+                                  End Sub)
+        Ui.Click(view, "BtnPrint")
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceAndDeliveryNoteHoldTheSlipAndRecordPrintDates()
+        Ui.Run(Sub()
+                   SlipTests.Masters()
+                   Ui.Scalar("INSERT INTO MyCompanyMaster VALUES('自社', 'T123', '100-0002', '千代田区', '03-1111-1111', '', '', '', 2)")
+                   SlipTests.NewSlip("12月分")
+                   Dim view = Ui.Open(Of DataView)()
+                   Dim invoice = Path.Combine(Ui.Folder, "invoice.xlsx"), delivery = Path.Combine(Ui.Folder, "delivery.xlsx")
+                   Dim opened As New StringWriter
+                   Dim out = Console.Out
+                   Console.SetOut(opened)
+                   Try
+                       Print(view, Sub(o)
+                                       Ui.Find(Of CheckBox)(o, "ChkSeiOutput").Checked = True
+                                       Ui.Find(Of CheckBox)(o, "ChkNouOutput").Checked = True
+                                       Ui.AnswerFile(invoice)
+                                       Ui.AnswerFile(delivery)
+                                       Ui.Answer(DialogResult.Yes)
+                                       Ui.Click(o, "BtnOutput")
+                                   End Sub)
+                   Finally
+                       Console.SetOut(out)
+                   End Try
+                   Assert.Contains("Excel: " & invoice, opened.ToString)
+                   Assert.Contains("Excel: " & delivery, opened.ToString)
+
+                   Dim today = Date.Today
+                   Using book As New XLWorkbook(invoice)
+                       Assert.Equal({"御請求書", "山田商事", "12月分", "S-1", today.ToString("yyyy/MM/dd"), "2024/12/15", "りんご ※", "3", "1500", "4500", "ナイフ", "2345",
+                                     "4500", "360", "4690", "469", "9190", "829", "10019", "自社", "T123", "千代田区"},
+                                    {"表題", "取引先会社名", "件名", "請求No", "請求日", "取引日1", "製品名1", "数量1", "単価1", "金額1", "製品名2", "単価2",
+                                     "小計8", "税額8", "小計10", "税額10", "小計", "税額", "合計金額", "請求元会社名", "登録番号", "自社住所"}.Select(Function(n) Named(book, n)))
+                   End Using
+                   Using book As New XLWorkbook(delivery)
+                       Assert.Equal({"納品書", "N-1", today.ToString("yyyy/MM/dd"), "L-01", "", "10019"},
+                                    {"表題", "納品No", "納品日", "備考1", "備考2", "合計金額"}.Select(Function(n) Named(book, n)))
+                   End Using
+                   Dim ymd = today.ToString("yyyyMMdd")
+                   Assert.Equal($"integer{ymd}|integer{ymd}", Ui.Scalar("SELECT typeof(SeikyuPrintDate) || SeikyuPrintDate || '|' || typeof(NouhinPrintDate) || NouhinPrintDate FROM DenpyouData"))
+                   Dim item = Ui.Find(Of ListView)(view, "LstProdList").Items(0)
+                   Assert.Equal(today.ToString("yyyy/MM/dd"), item.SubItems(3).Text)
+                   Assert.Equal(today.ToString("yyyy/MM/dd"), item.SubItems(4).Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LayoutNameMissingFromTheTemplateStopsAndWritesNothing()
+        Ui.Run(Sub()
+                   SlipTests.Masters()
+                   SlipTests.NewSlip("12月分")
+                   Ui.Scalar("INSERT INTO ReportOutPattern VALUES(1, 25, '無い名前', 0, 'x', 0, 0)")
+                   Dim view = Ui.Open(Of DataView)()
+                   Dim invoice = Path.Combine(Ui.Folder, "invoice.xlsx")
+                   Print(view, Sub(o)
+                                   Ui.Find(Of CheckBox)(o, "ChkSeiOutput").Checked = True
+                                   Ui.Find(Of CheckBox)(o, "ChkNouOutput").Checked = False
+                                   Ui.AnswerFile(invoice)
+                                   Ui.Answer(DialogResult.OK)
+                                   Ui.Click(o, "BtnOutput")
+                               End Sub)
+                   Assert.Equal("セル名称『無い名前』は存在しません。帳票カスタマイズ設定を見直してください。", Ui.Messages.Last())
+                   Assert.False(File.Exists(invoice))
+                   Assert.IsType(Of DBNull)(Ui.Scalar("SELECT SeikyuPrintDate FROM DenpyouData"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TotalSheetHoldsEveryListedSlipAndMovesTheTwentyNinthRowToANewSheet()
+        Ui.Run(Sub()
+                   SlipTests.Masters()
+                   For i = 1 To 5
+                       SlipTests.NewSlip("件名" & i)
+                   Next
+                   Dim view = Ui.Open(Of DataView)()
+                   Dim total = Path.Combine(Ui.Folder, "total.xlsx")
+                   Ui.AnswerFile(total)
+                   Ui.Answer(DialogResult.No)
+                   Ui.Click(view, "BtnTotalPrint")
+                   ' Each slip takes a header row, two lines and a row for each of the three rates.
+                   Using book As New XLWorkbook(total)
+                       Dim first = book.Worksheet("合計表_1")
+                       Assert.Equal("山田商事 件名1", first.Cell("取引先1").GetString())
+                       Assert.Equal("りんご ※", first.Cell("商品名2").GetString())
+                       Assert.Equal("1500", first.Cell("単価2").GetString())
+                       Assert.Equal(#12/15/2024#, first.Cell("取引日2").GetDateTime())
+                       Assert.Equal("税額（8％対象）", first.Cell("LotNo5").GetString())
+                       Assert.Equal("360", first.Cell("単価5").GetString())
+                       Assert.Equal("4690", first.Cell("金額6").GetString())
+                       Assert.Equal("山田商事 件名5", first.Cell("取引先25").GetString())
+                       Dim second = book.Worksheet("合計表_2")
+                       Assert.Equal("税額（10％対象）", second.Cell("LotNo2").GetString())
+                       Assert.Equal("", second.Cell("LotNo3").GetString())
+                       Assert.False(book.Worksheets.Contains("Template"))
+                       Assert.Equal(XLWorksheetVisibility.VeryHidden, book.Worksheet("END").Visibility)
+                   End Using
+               End Sub)
+    End Sub
+End Class
