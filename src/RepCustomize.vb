@@ -236,11 +236,12 @@ Public Class RepCustomize
         UpdFlg = r.Read()
 
         command = dbCommon.objConnect.CreateCommand()
-        If CmbRepNo.Text.Substring(0, CmbRepNo.Text.IndexOf("：")) = "9999" Then
-            command.Parameters.Add(New SQLiteParameter("@REPNO", dbCommon.GetBrankNo(4)))
-        Else
-            command.Parameters.Add(New SQLiteParameter("@REPNO", CmbRepNo.Text.Substring(0, CmbRepNo.Text.IndexOf("："))))
+        ' A new layout takes the next free number, for its patterns below too.
+        Dim sRepNo As String = CmbRepNo.Text.Substring(0, CmbRepNo.Text.IndexOf("："))
+        If sRepNo = "9999" Then
+            sRepNo = CStr(dbCommon.GetBrankNo(4))
         End If
+        command.Parameters.Add(New SQLiteParameter("@REPNO", sRepNo))
         command.Parameters.Add(New SQLiteParameter("@REPNAME", TxtRepName.Text))
         command.Parameters.Add(New SQLiteParameter("@REPTYPE", CmbRepType.Text.Substring(0, CmbRepType.Text.IndexOf("："))))
         command.Parameters.Add(New SQLiteParameter("@REPFNAME", TxtRepFileName.Text))
@@ -266,7 +267,7 @@ Public Class RepCustomize
         command = dbCommon.objConnect.CreateCommand()
         ' All stored patterns for the report are deleted and every grid row is inserted again, so
         ' ItemNo is renumbered from 1 on each save.
-        command.Parameters.Add(New SQLiteParameter("@REPNO", Integer.Parse(CmbRepNo.Text.Substring(0, CmbRepNo.Text.IndexOf("：")))))
+        command.Parameters.Add(New SQLiteParameter("@REPNO", Integer.Parse(sRepNo)))
         command.CommandText =
         "delete from ReportOutPattern where ReportNo = @REPNO"
         command.ExecuteReader()
@@ -278,7 +279,7 @@ Public Class RepCustomize
 
                 command = dbCommon.objConnect.CreateCommand()
 
-                command.Parameters.Add(New SQLiteParameter("@REPNO", CmbRepNo.Text.Substring(0, CmbRepNo.Text.IndexOf("："))))
+                command.Parameters.Add(New SQLiteParameter("@REPNO", sRepNo))
                 command.Parameters.Add(New SQLiteParameter("@ITEMNO", ItemNo)) 'foreachでインクリメント
                 command.Parameters.Add(New SQLiteParameter("@CELLNAME", objrow.Cells(0).Value))
                 command.Parameters.Add(New SQLiteParameter("@ATTR", objrow.Cells(1).Value))
@@ -355,8 +356,8 @@ Public Class RepCustomize
 
     Private Sub BtnClear_Click(sender As Object, e As EventArgs) Handles BtnClear.Click
 
-        '帳票番号をシステムの次の番号でセット
-        CmbRepNo.Text = dbCommon.GetBrankNo(4) & "：(新規作成)"
+        '新規作成を選択(帳票番号は保存時にシステムの次の番号でセット)
+        CmbRepNo.SelectedIndex = CmbRepNo.Items.Count - 1
 
         '各テキストボックスを初期化
         TxtRepName.Text = ""
