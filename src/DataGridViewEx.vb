@@ -26,7 +26,7 @@ Public Class DataGridViewEx
     Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
         'エンターキーは処理を書き換え、かつタブキーの処理を行う
         If e.KeyCode = Keys.Enter Then
-            Return Me.ProcessTabKey(e.KeyCode)
+            Return Me.ProcessTabKey(e.KeyData)
         End If
 
         Return MyBase.ProcessDataGridViewKey(e)

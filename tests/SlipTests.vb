@@ -84,4 +84,25 @@ Public Class SlipTests
                    Ui.Press(view, list, Keys.Enter)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub MissingOrUsedNumberIsRefused()
+        Ui.Run(Sub()
+                   Masters()
+                   NewSlip("a")
+                   Dim d As New DataDetail
+                   d.SetDenpyoNo(0)
+                   d.Show()
+                   Assert.Equal("00002", Ui.Find(Of TextBox)(d, "TxtDocNo").Text)
+                   Ui.Find(Of TextBox)(d, "TxtDocNo").Text = "1"
+                   Ui.Answer(DialogResult.OK)
+                   Ui.Click(d, "BtnUpd")
+                   Assert.Equal("既に使用されている伝票Noです。", Ui.Messages.Last())
+                   Ui.Find(Of TextBox)(d, "TxtDocNo").Text = ""
+                   Ui.Answer(DialogResult.OK)
+                   Ui.Click(d, "BtnUpd")
+                   Assert.Equal("伝票Noが未登録です。", Ui.Messages.Last())
+                   Assert.Equal(1L, Ui.Scalar("SELECT COUNT(*) FROM DenpyouData"))
+               End Sub)
+    End Sub
 End Class
