@@ -68,6 +68,15 @@ Public Class DataGridViewEx
         End Set
     End Property
 
+    ' Mono draws no text in a cell lower than its font's line, where Windows clips the text.
+    Protected Overrides Sub OnRowsAdded(e As DataGridViewRowsAddedEventArgs)
+        Dim lineHeight As Integer = If(RowsDefaultCellStyle.Font, Font).Height + 5
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            If Rows(i).Height < lineHeight Then Rows(i).Height = lineHeight
+        Next
+        MyBase.OnRowsAdded(e)
+    End Sub
+
     Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
         Dim cell As DataGridViewComboBoxCell = If(e.RowIndex < 0, Nothing, TryCast(Me(e.ColumnIndex, e.RowIndex), DataGridViewComboBoxCell))
         Dim table As DataTable = If(cell Is Nothing, Nothing, TryCast(cell.DataSource, DataTable))

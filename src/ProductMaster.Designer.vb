@@ -101,7 +101,6 @@ Partial Class ProductMaster
         Me.TxtProdName.Name = "TxtProdName"
         Me.TxtProdName.Size = New System.Drawing.Size(504, 34)
         Me.TxtProdName.TabIndex = 1
-        Me.TxtProdName.Text = vbCrLf
         '
         'TxtPrice
         '
