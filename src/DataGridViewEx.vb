@@ -68,13 +68,11 @@ Public Class DataGridViewEx
         End Set
     End Property
 
-    ' Mono draws no text in a cell lower than its font's line, where Windows clips the text.
-    Protected Overrides Sub OnRowsAdded(e As DataGridViewRowsAddedEventArgs)
-        Dim lineHeight As Integer = If(RowsDefaultCellStyle.Font, Font).Height + 5
-        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
-            If Rows(i).Height < lineHeight Then Rows(i).Height = lineHeight
-        Next
-        MyBase.OnRowsAdded(e)
+    ' Mono draws no text in a cell lower than its font's line, where Windows clips the text. The
+    ' rows of this program are made after the grid's window, from this template.
+    Protected Overrides Sub OnHandleCreated(e As EventArgs)
+        RowTemplate.Height = Math.Max(RowTemplate.Height, If(RowsDefaultCellStyle.Font, Font).Height + 5)
+        MyBase.OnHandleCreated(e)
     End Sub
 
     Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
