@@ -1,11 +1,8 @@
 Public Class DataViewTests
     ''' <summary>Three slips: 1 printed on 2024/12/01 (both), 2 printed 2024/12/10 (invoice only), 3 unprinted; slip 3 of another customer.</summary>
     Private Shared Sub ThreeSlips()
-        SlipTests.Masters()
+        SlipTests.Slips(3)
         Ui.Scalar("INSERT INTO ClientMaster VALUES(2, '鈴木工業', NULL, NULL, NULL, NULL)")
-        For i = 1 To 3
-            SlipTests.NewSlip("件名" & i)
-        Next
         Ui.Scalar("UPDATE DenpyouData SET SeikyuPrintDate = 20241201, NouhinPrintDate = 20241201 WHERE DenpyouNo = 1")
         Ui.Scalar("UPDATE DenpyouData SET SeikyuPrintDate = 20241210 WHERE DenpyouNo = 2")
         Ui.Scalar("UPDATE DenpyouData SET CompanyNo = 2 WHERE DenpyouNo = 3")
@@ -97,10 +94,7 @@ Public Class DataViewTests
     <Fact>
     Public Sub DemoEditionRefusesASixthSlip()
         Ui.Run(Sub()
-                   SlipTests.Masters()
-                   For i = 1 To 5
-                       SlipTests.NewSlip("件名" & i)
-                   Next
+                   SlipTests.Slips(5)
                    Dim view = Ui.Open(Of DataView)()
                    Ui.Answer(DialogResult.OK)
                    Ui.Click(view, "BtnAdd")

@@ -88,10 +88,7 @@ Public Class OutputTests
     <Fact>
     Public Sub TotalSheetHoldsEveryListedSlipAndMovesTheTwentyNinthRowToANewSheet()
         Ui.Run(Sub()
-                   SlipTests.Masters()
-                   For i = 1 To 5
-                       SlipTests.NewSlip("件名" & i)
-                   Next
+                   SlipTests.Slips(5)
                    Dim view = Ui.Open(Of DataView)()
                    Dim total = Path.Combine(Ui.Folder, "total.xlsx")
                    Ui.AnswerFile(total)

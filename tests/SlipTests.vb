@@ -51,6 +51,14 @@ Public Class SlipTests
         d.Close()
     End Sub
 
+    ''' <summary>The masters and that many saved slips, titled 件名1, 件名2, ...</summary>
+    Friend Shared Sub Slips(count As Integer)
+        Masters()
+        For i = 1 To count
+            NewSlip("件名" & i)
+        Next
+    End Sub
+
     <Fact>
     Public Sub SlipWithTwoRatesIsSavedListedAndReopened()
         Ui.Run(Sub()
