@@ -47,6 +47,16 @@ Public Class DataGridViewEx
         MyBase.OnCellEndEdit(e)
     End Sub
 
+    Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
+        Dim cell As DataGridViewComboBoxCell = If(e.RowIndex < 0, Nothing, TryCast(Me(e.ColumnIndex, e.RowIndex), DataGridViewComboBoxCell))
+        Dim table As DataTable = If(cell Is Nothing, Nothing, TryCast(cell.DataSource, DataTable))
+        If table IsNot Nothing AndAlso e.Value IsNot Nothing Then
+            Dim found As DataRow = table.Rows.Cast(Of DataRow).FirstOrDefault(Function(r) r(cell.ValueMember).ToString() = e.Value.ToString())
+            If found IsNot Nothing Then e.Value = found(cell.DisplayMember)
+        End If
+        MyBase.OnCellFormatting(e)
+    End Sub
+
     ' Mono's grid inserts a cell set here in front of the one in its place, which Windows replaces;
     ' the cell pushed aside is dropped again.
     Default Public Overloads Property Item(columnIndex As Integer, rowIndex As Integer) As DataGridViewCell
@@ -73,15 +83,5 @@ Public Class DataGridViewEx
     Protected Overrides Sub OnHandleCreated(e As EventArgs)
         RowTemplate.Height = Math.Max(RowTemplate.Height, If(RowsDefaultCellStyle.Font, Font).Height + 5)
         MyBase.OnHandleCreated(e)
-    End Sub
-
-    Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
-        Dim cell As DataGridViewComboBoxCell = If(e.RowIndex < 0, Nothing, TryCast(Me(e.ColumnIndex, e.RowIndex), DataGridViewComboBoxCell))
-        Dim table As DataTable = If(cell Is Nothing, Nothing, TryCast(cell.DataSource, DataTable))
-        If table IsNot Nothing AndAlso e.Value IsNot Nothing Then
-            Dim found As DataRow = table.Rows.Cast(Of DataRow).FirstOrDefault(Function(r) r(cell.ValueMember).ToString() = e.Value.ToString())
-            If found IsNot Nothing Then e.Value = found(cell.DisplayMember)
-        End If
-        MyBase.OnCellFormatting(e)
     End Sub
 End Class
