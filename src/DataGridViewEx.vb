@@ -28,6 +28,19 @@ Public Class DataGridViewEx
         If e.KeyCode = Keys.Enter Then
             Return Me.ProcessTabKey(e.KeyData)
         End If
+        ' Mono deletes the selected rows without the UserDeletingRow and UserDeletedRow that
+        ' Windows raises for each, so they are raised here.
+        If e.KeyCode = Keys.Delete AndAlso AllowUserToDeleteRows AndAlso Not IsCurrentCellInEditMode Then
+            For Each row As DataGridViewRow In SelectedRows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).ToList()
+                Dim deleting As New DataGridViewRowCancelEventArgs(row)
+                OnUserDeletingRow(deleting)
+                If Not deleting.Cancel Then
+                    Rows.Remove(row)
+                    OnUserDeletedRow(New DataGridViewRowEventArgs(row))
+                End If
+            Next
+            Return True
+        End If
 
         Return MyBase.ProcessDataGridViewKey(e)
     End Function

@@ -113,4 +113,26 @@ Public Class SlipTests
                    Assert.Equal(1L, Ui.Scalar("SELECT COUNT(*) FROM DenpyouData"))
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub LineIsDeletedOnlyAfterTheQuestion()
+        Ui.Run(Sub()
+                   Slips(1)
+                   Dim d As New DataDetail
+                   d.SetDenpyoNo(1)
+                   d.Show()
+                   Dim grid = Ui.Find(Of DataGridView)(d, "GrdDetail")
+                   Dim key = GetType(DataGridView).GetMethod("ProcessDataGridViewKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                   grid.CurrentCell = grid(0, 0)
+                   grid.Rows(0).Selected = True
+                   Ui.Answer(DialogResult.No)
+                   key.Invoke(grid, {New KeyEventArgs(Keys.Delete)})
+                   Assert.Equal(2, grid.Rows.Count - 1)
+                   grid.Rows(0).Selected = True
+                   Ui.Answer(DialogResult.Yes)
+                   key.Invoke(grid, {New KeyEventArgs(Keys.Delete)})
+                   Assert.Equal("選択している行を削除しますか？", Ui.Messages.Last())
+                   Assert.Equal("ナイフ", grid("ProdName", 0).FormattedValue)
+               End Sub)
+    End Sub
 End Class
