@@ -26,6 +26,26 @@ Public Class SharedRulesTests
         Assert.Equal("請求書、納品書に出力する件名を入力します。", GuideCtrl.GetGuideText(detail, 2, 3))
     End Sub
 
+    ''' <summary>The tooltip that SetButtonToolTip gave the button, found through the button's MouseEnter handler.</summary>
+    Private Shared Function TipOf(button As Button) As String
+        Dim events = DirectCast(GetType(ComponentModel.Component).GetProperty("Events", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(button), ComponentModel.EventHandlerList)
+        Dim handler = events(GetType(Control).GetField("MouseEnterEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing))
+        Return handler.GetInvocationList().Select(Function(d) d.Target).OfType(Of ToolTip).Single().GetToolTip(button)
+    End Function
+
+    <Fact>
+    Public Sub EveryButtonNestedOrNotGetsTheTooltipOfItsTabIndex()
+        Dim menu As New Form With {.Name = "Menu"}
+        Dim top As New Button With {.TabIndex = 6}
+        Dim panel As New Panel
+        Dim nested As New Button With {.TabIndex = 2}
+        panel.Controls.Add(nested)
+        menu.Controls.AddRange({top, panel})
+        GuideCtrl.SetButtonToolTip(menu)
+        Assert.Equal("請求書・納品書発行ツールを終了します。", TipOf(top))
+        Assert.Equal("顧客先情報の登録を行います。", TipOf(nested))
+    End Sub
+
     <Fact>
     Public Sub DateWithoutValueShowsBlankUntilADateIsSet()
         Ui.Run(Sub()
