@@ -35,9 +35,7 @@ Public Class LotTests
                                            End Sub)
                    Ui.Click(menu, "BtnLotMaster")
 
-                   Dim detail = New DataDetail
-                   detail.SetDenpyoNo(0)
-                   detail.Show()
+                   Dim detail = SlipTests.OpenSlip(0)
                    Dim grid = Ui.Find(Of DataGridView)(detail, "GrdDetail")
                    SlipTests.ChooseCell(grid, 0, "ProdName", "ナイフ")
                    Assert.Equal(2345L, grid("UnitPrice", 0).Value)

@@ -75,10 +75,9 @@ Public Class SharedRulesTests
                    grid.Columns.Add("B", "B")
                    f.Show()
                    grid.CurrentCell = grid(0, 0)
-                   Dim key = GetType(DataGridView).GetMethod("ProcessDataGridViewKey", BindingFlags.Instance Or BindingFlags.NonPublic)
-                   key.Invoke(grid, {New KeyEventArgs(Keys.Enter)})
+                   Ui.GridKey(grid, Keys.Enter)
                    Assert.Equal(1, grid.CurrentCell.ColumnIndex)
-                   key.Invoke(grid, {New KeyEventArgs(Keys.Enter Or Keys.Shift)})
+                   Ui.GridKey(grid, Keys.Enter Or Keys.Shift)
                    Assert.Equal(0, grid.CurrentCell.ColumnIndex)
                End Sub)
     End Sub

@@ -42,11 +42,17 @@ Public Class SlipTests
         Ui.Click(d, "BtnUpd")
     End Sub
 
+    ''' <summary>Opens the slip screen on that slip, 0 for a new one, as DataView does.</summary>
+    Friend Shared Function OpenSlip(no As Integer) As DataDetail
+        Dim d As New DataDetail
+        d.SetDenpyoNo(no)
+        d.Show()
+        Return d
+    End Function
+
     ''' <summary>Enters and saves a new slip on the slip screen.</summary>
     Friend Shared Sub NewSlip(title As String)
-        Dim d As New DataDetail
-        d.SetDenpyoNo(0)
-        d.Show()
+        Dim d = OpenSlip(0)
         EnterSlip(d, title)
         d.Close()
     End Sub
@@ -98,9 +104,7 @@ Public Class SlipTests
         Ui.Run(Sub()
                    Masters()
                    NewSlip("a")
-                   Dim d As New DataDetail
-                   d.SetDenpyoNo(0)
-                   d.Show()
+                   Dim d = OpenSlip(0)
                    Assert.Equal("00002", Ui.Find(Of TextBox)(d, "TxtDocNo").Text)
                    Ui.Find(Of TextBox)(d, "TxtDocNo").Text = "1"
                    Ui.Answer(DialogResult.OK)
@@ -118,19 +122,16 @@ Public Class SlipTests
     Public Sub LineIsDeletedOnlyAfterTheQuestion()
         Ui.Run(Sub()
                    Slips(1)
-                   Dim d As New DataDetail
-                   d.SetDenpyoNo(1)
-                   d.Show()
+                   Dim d = OpenSlip(1)
                    Dim grid = Ui.Find(Of DataGridView)(d, "GrdDetail")
-                   Dim key = GetType(DataGridView).GetMethod("ProcessDataGridViewKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
                    grid.CurrentCell = grid(0, 0)
                    grid.Rows(0).Selected = True
                    Ui.Answer(DialogResult.No)
-                   key.Invoke(grid, {New KeyEventArgs(Keys.Delete)})
+                   Ui.GridKey(grid, Keys.Delete)
                    Assert.Equal(2, grid.Rows.Count - 1)
                    grid.Rows(0).Selected = True
                    Ui.Answer(DialogResult.Yes)
-                   key.Invoke(grid, {New KeyEventArgs(Keys.Delete)})
+                   Ui.GridKey(grid, Keys.Delete)
                    Assert.Equal("選択している行を削除しますか？", Ui.Messages.Last())
                    Assert.Equal("ナイフ", grid("ProdName", 0).FormattedValue)
                End Sub)

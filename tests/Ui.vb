@@ -152,6 +152,11 @@ Public Class Ui
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {New KeyEventArgs(key)})
     End Sub
 
+    ''' <summary>A key on the grid while it has the focus and no cell is in edit.</summary>
+    Public Shared Sub GridKey(grid As DataGridView, key As Keys)
+        GetType(DataGridView).GetMethod("ProcessDataGridViewKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New KeyEventArgs(key)})
+    End Sub
+
     ''' <summary>Opens the form as the program does and waits until it has loaded.</summary>
     Public Shared Function Open(Of T As {Form, New})() As T
         Dim f As New T
