@@ -91,10 +91,11 @@ Public Class DataGridViewEx
         End Set
     End Property
 
-    ' Mono draws no text in a cell lower than its font's line, where Windows clips the text. The
-    ' rows of this program are made after the grid's window, from this template.
+    ' Mono draws no text in a cell lower than its text's line (Latin and Japanese text may come from
+    ' two fonts of different heights), where Windows clips the text. The rows of this program are
+    ' made after the grid's window, from this template.
     Protected Overrides Sub OnHandleCreated(e As EventArgs)
-        RowTemplate.Height = Math.Max(RowTemplate.Height, If(RowsDefaultCellStyle.Font, Font).Height + 5)
+        RowTemplate.Height = Math.Max(RowTemplate.Height, TextRenderer.MeasureText("0表", If(If(RowsDefaultCellStyle.Font, DefaultCellStyle.Font), Font)).Height + 4)
         MyBase.OnHandleCreated(e)
     End Sub
 End Class
