@@ -83,6 +83,7 @@ Public Class RepCustomize
     Private Sub CmbRepNoListUpdate()
 
         '帳票番号リスト更新
+        CmbRepNo.Items.Clear()
         Dim dsConfig As DataSet = New DataSet()
         Dim commandConfig As SQLiteDataAdapter =
         New SQLiteDataAdapter("SELECT DISTINCT ReportNo,ReportName FROM ReportConfig ORDER BY ReportNo", dbCommon.objConnect)
@@ -306,6 +307,7 @@ Public Class RepCustomize
 
         'Callの間にあるものはデータ集計ではなく、画面表示用の処理
         Call CmbRepNoListUpdate()
+        CmbRepNo.SelectedItem = sRepNo & "：" & TxtRepName.Text
         Call GridUpdate()
 
         MsgBox("帳票設定を保存しました。")

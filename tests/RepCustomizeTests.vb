@@ -32,7 +32,8 @@ Public Class RepCustomizeTests
                    Assert.Equal("帳票設定を保存しました。", Ui.Messages.Last())
                    Assert.Equal("簡易請求書|0|SeikyuTemp.xlsx", Ui.Scalar("SELECT ReportName || '|' || ReportType || '|' || TempFileName FROM ReportConfig WHERE ReportNo = 3"))
 
-                   layouts.SelectedItem = "3：簡易請求書"
+                   Assert.Equal({"1：標準請求書", "2：標準納品書", "3：簡易請求書", "9999：(新規作成)"}, layouts.Items.Cast(Of Object).Select(Function(i) i.ToString))
+                   Assert.Equal("3：簡易請求書", layouts.Text)
                    Assert.Equal({"表題|0|請求書(簡易)", "件名|1|件名"}, grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) $"{r.Cells(0).Value}|{r.Cells(1).Value}|{r.Cells(2).Value}"))
                    Assert.Equal("件名", Ui.Find(Of DataGridView)(f, "DataGridViewDB")(1, 0).Value)
                    Assert.True(Ui.Find(Of Button)(f, "BtnUpdate").Enabled)
