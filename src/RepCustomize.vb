@@ -307,8 +307,8 @@ Public Class RepCustomize
 
         'Callの間にあるものはデータ集計ではなく、画面表示用の処理
         Call CmbRepNoListUpdate()
+        ' Selecting the saved layout shows it again: SelectedIndexChanged runs GridUpdate.
         CmbRepNo.SelectedItem = sRepNo & "：" & TxtRepName.Text
-        Call GridUpdate()
 
         MsgBox("帳票設定を保存しました。")
 
