@@ -50,6 +50,7 @@ Public Class DataDetail
                 giCompTaxNo = reader.GetValue(0)
             End If
         End If
+        reader.Close()
 
         ' Get SalesTaxRateMaster
         GetSalesTaxRateMaster()
@@ -185,15 +186,16 @@ Public Class DataDetail
         ' its array index + 1.
         CmbCustomerName.Items.Add("")
         iIndex = 0
-        ' The array starts with one element so that UBound in DetailDisp is defined even when
-        ' ClientMaster has no rows.
-        ReDim giCompanyNo(iIndex)
+        ' The array starts empty, so the search in DetailDisp finds no company while ClientMaster
+        ' has no rows.
+        ReDim giCompanyNo(iIndex - 1)
         Do While reader.Read
             CmbCustomerName.Items.Add(reader.GetString(0))
             ReDim Preserve giCompanyNo(iIndex)
             giCompanyNo(iIndex) = reader.GetValue(1)
             iIndex += 1
         Loop
+        reader.Close()
 
         Return True
     End Function
@@ -214,6 +216,7 @@ Public Class DataDetail
         If reader.Read Then
             iCompanyNo = reader.GetValue(0)
         End If
+        reader.Close()
         iRet = iCompanyNo
 
         Return iRet
@@ -235,6 +238,7 @@ Public Class DataDetail
         If reader.Read Then
             sTitle = reader.GetString(0)
         End If
+        reader.Close()
         sRet = sTitle
 
         Return sRet
@@ -269,6 +273,7 @@ Public Class DataDetail
         If reader.Read Then
             lUnitPrice = reader.GetInt64(0)
         End If
+        reader.Close()
         lRet = lUnitPrice
 
         Return lRet
@@ -603,6 +608,7 @@ Public Class DataDetail
                 DtNouhinDate.Value = Nothing
             End If
         End If
+        reader.Close()
 
         OutputDataDisp = True
 

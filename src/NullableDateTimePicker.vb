@@ -66,12 +66,21 @@ Public Class NullableDateTimePicker
         MyBase.OnPreviewKeyDown(e)
     End Sub
 
+    Private _dropDownValue As Date
+
+    Protected Overrides Sub OnDropDown(ByVal e As System.EventArgs)
+        _dropDownValue = MyBase.Value
+        MyBase.OnDropDown(e)
+    End Sub
+
     ''' <summary>
-    ''' Choosing a date from the calendar always ends the blank state.
+    ''' A date chosen from the calendar ends the blank state; closing without a choice keeps it.
     ''' </summary>
     Protected Overrides Sub OnCloseUp(ByVal e As System.EventArgs)
-        MyBase.CustomFormat = _customFormat
-        _null = False
+        If MyBase.Value <> _dropDownValue Then
+            MyBase.CustomFormat = _customFormat
+            _null = False
+        End If
         MyBase.OnCloseUp(e)
     End Sub
 
@@ -98,7 +107,7 @@ Public Class NullableDateTimePicker
                 Exit Property
             End If
             MyBase.Value = newValue.Value
-            CustomFormat = _customFormat
+            MyBase.CustomFormat = _customFormat
             _null = False
         End Set
     End Property
@@ -118,7 +127,7 @@ Public Class NullableDateTimePicker
                     MyBase.CustomFormat = NULL_FORMAT
                     _null = True
                 Else
-                    CustomFormat = _customFormat
+                    MyBase.CustomFormat = _customFormat
                     _null = False
                 End If
             Catch e As Exception
@@ -136,10 +145,9 @@ Public Class NullableDateTimePicker
         End Get
         Set(ByVal newFormatStr As String)
             _customFormat = newFormatStr
-            MyBase.CustomFormat = newFormatStr
-            ' A blank format never sets the null state; it can only clear it.
-            If Not String.IsNullOrEmpty(Trim(newFormatStr)) Then
-                _null = False
+            ' A blank control stays blank and keeps the format for the next date shown.
+            If Not _null Then
+                MyBase.CustomFormat = newFormatStr
             End If
         End Set
     End Property

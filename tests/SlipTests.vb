@@ -136,4 +136,17 @@ Public Class SlipTests
                    Assert.Equal("ナイフ", grid("ProdName", 0).FormattedValue)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub SlipWithTheBlankCustomerIsSavedAndShownWhileNoCustomerIsRegistered()
+        Ui.Run(Sub()
+                   Dim d = OpenSlip(0)
+                   Ui.Find(Of ComboBox)(d, "CmbCustomerName").SelectedIndex = 0
+                   Ui.Answer(DialogResult.OK)
+                   Ui.Click(d, "BtnUpd")
+                   Assert.Equal("更新しました。", Ui.Messages.Last())
+                   Assert.Equal(0, Ui.Find(Of ComboBox)(d, "CmbCustomerName").SelectedIndex)
+                   Assert.IsType(Of DBNull)(Ui.Scalar("SELECT CompanyNo FROM DenpyouData"))
+               End Sub)
+    End Sub
 End Class
