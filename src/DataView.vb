@@ -569,6 +569,7 @@ Public Class DataView
             iCompanyNo(i) = CInt(reader.GetValue(0))
             i += 1
         Loop
+        reader.Close()
 
         CreateCustmerCmb = True
     End Function
@@ -674,6 +675,8 @@ Public Class DataView
         saveFileDialog.Filter = "XLSXファイル(*.xlsx)|*.xlsx"
         saveFileDialog.FilterIndex = 1
         saveFileDialog.Title = "保存先のファイルを選択してください"
+        ' The relative template path below needs the working folder kept.
+        saveFileDialog.RestoreDirectory = True
 
         If saveFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' A file already open in another program is not overwritten, and no workbook is built.

@@ -41,6 +41,7 @@ Public Class OutputCheck
         ' The combo needs at least one ReportConfig row of this type; with none, setting
         ' SelectedIndex to 0 throws.
         CmbSeiRepNo.SelectedIndex = 0
+        sqlRead.Close()
 
         Dim sqlCmd2 As SQLiteCommand = objConnect.CreateCommand
         sqlCmd2.CommandText = "Select * From ReportConfig 
@@ -51,6 +52,7 @@ Public Class OutputCheck
             CmbNouRepNo.Items.Add(sqlRead("ReportNo").ToString & ":" & sqlRead("ReportName").ToString)
         End While
         CmbNouRepNo.SelectedIndex = 0
+        sqlRead.Close()
 
     End Sub
 
@@ -94,6 +96,8 @@ Public Class OutputCheck
                 saveFile.Filter = "XLSXファイル(*.xlsx)|*.xlsx"
                 saveFile.FilterIndex = 1
                 saveFile.Title = "保存先のファイルを選択してください"
+                ' The relative template path below needs the working folder kept.
+                saveFile.RestoreDirectory = True
 
                 If saveFile.ShowDialog = DialogResult.OK Then
 
@@ -189,6 +193,7 @@ Public Class OutputCheck
                                     Case "取引日"
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                            sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("TradingDay"), 4) & "年" & Mid(sqlReadSei("TradingDay"), 5, 2) & "月" & Strings.Right(sqlReadSei("TradingDay"), 2) & "日"
                                         Else
                                             d = 1
@@ -206,6 +211,7 @@ Public Class OutputCheck
                                     Case "製品名"
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                            sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("ProductName")
                                             ' SalesTaxRateNo 1 is the rate labelled 8% in the tax
                                             ' cases below, so ※ marks those items.
@@ -230,7 +236,8 @@ Public Class OutputCheck
                                     Case "数量"
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
-                                            Wsheet.Cell(sqlRead("CellName").ToString & d).Value = sqlReadSei("Quantity")
+                                            sqlReadSei.Read
+                                            Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Quantity")
                                         Else
                                             d = 1
                                             While sqlReadSei.Read
@@ -242,6 +249,7 @@ Public Class OutputCheck
                                     Case "単価"
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                            sqlReadSei.Read
                                             If IsDBNull(sqlReadSei("LotUnitPrice")) = False Then
                                                 Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("LotUnitPrice")
                                             Else
@@ -265,7 +273,8 @@ Public Class OutputCheck
                                     Case "金額"
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
-                                            Wsheet.Cell(sqlRead("CellName").ToString & d).Value = sqlReadSei("Price")
+                                            sqlReadSei.Read
+                                            Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Price")
                                         Else
                                             d = 1
                                             While sqlReadSei.Read
@@ -326,7 +335,7 @@ Public Class OutputCheck
                                             d = 1
                                             While sqlReadSei.Read
                                                 If IsDBNull(sqlReadSei("SeikyuDate")) = False Then
-                                                    Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("SeikyuDate"), 4) & "年" & Mid(sqlReadSei("SeikyuDate"), 5, 2) & "月" & Strings.Right(sqlReadSei("SeikyuDate"), 2) & "日"
+                                                    Wsheet.Cell(sqlRead("CellName").ToString & d).Value = Strings.Left(sqlReadSei("SeikyuDate"), 4) & "年" & Mid(sqlReadSei("SeikyuDate"), 5, 2) & "月" & Strings.Right(sqlReadSei("SeikyuDate"), 2) & "日"
                                                 End If
                                                 d += 1
                                             End While
@@ -355,7 +364,9 @@ Public Class OutputCheck
                                         Else
                                             d = 1
                                             While sqlReadSei.Read
-                                                Wsheet.Cell(sqlRead("CellName").ToString & d).Value = Strings.Left(sqlReadSei("PayLimit"), 4) & "年" & Mid(sqlReadSei("PayLimit"), 5, 2) & "月" & Strings.Right(sqlReadSei("PayLimit"), 2) & "日"
+                                                If IsDBNull(sqlReadSei("PayLimit")) = False Then
+                                                    Wsheet.Cell(sqlRead("CellName").ToString & d).Value = Strings.Left(sqlReadSei("PayLimit"), 4) & "年" & Mid(sqlReadSei("PayLimit"), 5, 2) & "月" & Strings.Right(sqlReadSei("PayLimit"), 2) & "日"
+                                                End If
                                                 d += 1
                                             End While
                                         End If
@@ -516,6 +527,7 @@ Public Class OutputCheck
                             sqlReadSei.Close()
                             sqlReadSei = sqlCommandSei.ExecuteReader
                         End While
+                        sqlRead.Close()
 
                         ' The path goes on the open list only after SaveAs returns, so the list
                         ' holds only files actually written. Output goes to the chosen path, not
@@ -538,6 +550,8 @@ Public Class OutputCheck
                         ' ExecuteReader runs the UPDATE and the reader it returns has no rows. The
                         ' print date is written only after the file was saved.
                         sqlReadSei = sqlCommandSei.ExecuteReader
+                        sqlReadSei.Close()
+                        sqlReadTax.Close()
 
                     End Using
                 End If
@@ -554,6 +568,8 @@ Public Class OutputCheck
                 saveFile.Filter = "XLSXファイル(*.xlsx)|*.xlsx"
                 saveFile.FilterIndex = 1
                 saveFile.Title = "保存先のファイルを選択してください"
+                ' The relative template path below needs the working folder kept.
+                saveFile.RestoreDirectory = True
 
                 If saveFile.ShowDialog = DialogResult.OK Then
 
@@ -616,6 +632,11 @@ Public Class OutputCheck
                                 End If
                             Next
 
+                            If flag = False Then
+                                MsgBox("セル名称『" & sqlRead("CellName") & "』は存在しません。帳票カスタマイズ設定を見直してください。")
+                                Exit Sub
+                            End If
+
                             If sqlRead("Attribute") = 0 Then
                                 Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlRead("OutPut").ToString
                             Else
@@ -624,6 +645,7 @@ Public Class OutputCheck
                                     Case "取引日"
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                            sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("TradingDay"), 4) & "年" & Mid(sqlReadSei("TradingDay"), 5, 2) & "月" & Strings.Right(sqlReadSei("TradingDay"), 2) & "日"
                                         Else
                                             d = 1
@@ -638,6 +660,7 @@ Public Class OutputCheck
                                     Case "製品名"
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                            sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("ProductName")
                                             If sqlReadSei("SalesTaxRateNo") = 1 Then
                                                 Wsheet.Cell(sqlRead("CellName").ToString).Value += " ※"
@@ -658,6 +681,7 @@ Public Class OutputCheck
                                     Case "数量"
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                            sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Quantity")
                                         Else
                                             d = 1
@@ -670,6 +694,7 @@ Public Class OutputCheck
                                     Case "単価"
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                            sqlReadSei.Read
                                             If IsDBNull(sqlReadSei("LotUnitPrice")) = False Then
                                                 Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("LotUnitPrice")
                                             Else
@@ -690,6 +715,7 @@ Public Class OutputCheck
                                     Case "金額"
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                            sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Price")
                                         Else
                                             d = 1
@@ -733,7 +759,7 @@ Public Class OutputCheck
                                         Else
                                             d = 1
                                             While sqlReadSei.Read
-                                                Wsheet.Cell(sqlRead("CellName").ToString & d).Value = sqlReadSei("SeikyuNo")
+                                                Wsheet.Cell(sqlRead("CellName").ToString & d).Value = sqlReadSei("NouhinNo")
                                                 d += 1
                                             End While
                                         End If
@@ -749,7 +775,7 @@ Public Class OutputCheck
                                             d = 1
                                             While sqlReadSei.Read
                                                 If IsDBNull(sqlReadSei("NouhinDate")) = False Then
-                                                    Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("NouhinDate"), 4) & "年" & Mid(sqlReadSei("NouhinDate"), 5, 2) & "月" & Strings.Right(sqlReadSei("NouhinDate"), 2) & "日"
+                                                    Wsheet.Cell(sqlRead("CellName").ToString & d).Value = Strings.Left(sqlReadSei("NouhinDate"), 4) & "年" & Mid(sqlReadSei("NouhinDate"), 5, 2) & "月" & Strings.Right(sqlReadSei("NouhinDate"), 2) & "日"
                                                 End If
                                                 d += 1
                                             End While
@@ -913,6 +939,7 @@ Public Class OutputCheck
                             sqlReadSei.Close()
                             sqlReadSei = sqlCommandSei.ExecuteReader
                         End While
+                        sqlRead.Close()
 
                         fileName = saveFile.FileName
                         Excel.SaveAs(fileName)

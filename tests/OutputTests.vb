@@ -69,7 +69,7 @@ Public Class OutputTests
         Ui.Run(Sub()
                    SlipTests.Masters()
                    SlipTests.NewSlip("12月分")
-                   Ui.Scalar("INSERT INTO ReportOutPattern VALUES(1, 25, '無い名前', 0, 'x', 0, 0)")
+                   Ui.Scalar("INSERT INTO ReportOutPattern VALUES(1, 25, '無い名前', 0, 'x', 0, 0), (2, 24, '無い名前', 0, 'x', 0, 0)")
                    Dim view = Ui.Open(Of DataView)()
                    Dim invoice = Path.Combine(Ui.Folder, "invoice.xlsx")
                    Print(view, Sub(o)
@@ -82,6 +82,55 @@ Public Class OutputTests
                    Assert.Equal("セル名称『無い名前』は存在しません。帳票カスタマイズ設定を見直してください。", Ui.Messages.Last())
                    Assert.False(File.Exists(invoice))
                    Assert.IsType(Of DBNull)(Ui.Scalar("SELECT SeikyuPrintDate FROM DenpyouData"))
+
+                   Dim delivery = Path.Combine(Ui.Folder, "delivery.xlsx")
+                   Print(view, Sub(o)
+                                   Ui.Find(Of CheckBox)(o, "ChkSeiOutput").Checked = False
+                                   Ui.Find(Of CheckBox)(o, "ChkNouOutput").Checked = True
+                                   Ui.AnswerFile(delivery)
+                                   Ui.Answer(DialogResult.OK)
+                                   Ui.Click(o, "BtnOutput")
+                               End Sub)
+                   Assert.Equal("セル名称『無い名前』は存在しません。帳票カスタマイズ設定を見直してください。", Ui.Messages.Last())
+                   Assert.False(File.Exists(delivery))
+                   Assert.IsType(Of DBNull)(Ui.Scalar("SELECT NouhinPrintDate FROM DenpyouData"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LayoutRowsFillACellFromTheFirstLineOrTheNumberedCellsFromEveryLine()
+        Ui.Run(Sub()
+                   SlipTests.Masters()
+                   SlipTests.NewSlip("12月分")
+                   Ui.Scalar("UPDATE SeikyuData SET PayLimit = NULL")
+                   Ui.Scalar("INSERT INTO ReportConfig VALUES(3, '一行請求書', 0, 'SeikyuTemp.xlsx'), (4, '一行納品書', 1, 'NouhinTemp.xlsx')")
+                   ' Detail 0 rows write the first line into a header cell; Detail 1 rows fill the
+                   ' numbered cells of every line.
+                   Ui.Scalar("INSERT INTO ReportOutPattern VALUES(3, 1, '表題', 1, '取引日', 0, 0), (3, 2, '件名', 1, '製品名', 0, 0), (3, 3, '請求No', 1, '数量', 0, 0)," &
+                             " (3, 4, '取引先会社名', 1, '単価', 0, 0), (3, 5, '備考', 1, '金額', 0, 0), (3, 6, '取引日', 1, '請求日', 1, 10), (3, 7, '製品名', 1, '支払期限', 1, 10)," &
+                             " (4, 1, '表題', 1, '取引日', 0, 0), (4, 2, '件名', 1, '製品名', 0, 0), (4, 3, '納品No', 1, '数量', 0, 0), (4, 4, '取引先会社名', 1, '単価', 0, 0)," &
+                             " (4, 5, '請求元会社名', 1, '金額', 0, 0), (4, 6, '取引日', 1, '納品日', 1, 10), (4, 7, '備考', 1, '納品No', 1, 10)")
+                   Dim view = Ui.Open(Of DataView)()
+                   Dim invoice = Path.Combine(Ui.Folder, "invoice.xlsx"), delivery = Path.Combine(Ui.Folder, "delivery.xlsx")
+                   Print(view, Sub(o)
+                                   Ui.Find(Of ComboBox)(o, "CmbSeiRepNo").SelectedIndex = 1
+                                   Ui.Find(Of ComboBox)(o, "CmbNouRepNo").SelectedIndex = 1
+                                   Ui.Find(Of CheckBox)(o, "ChkSeiOutput").Checked = True
+                                   Ui.Find(Of CheckBox)(o, "ChkNouOutput").Checked = True
+                                   Ui.AnswerFile(invoice)
+                                   Ui.AnswerFile(delivery)
+                                   Ui.Answer(DialogResult.No)
+                                   Ui.Click(o, "BtnOutput")
+                               End Sub)
+                   Dim today = Date.Today.ToString("yyyy/MM/dd")
+                   Using book As New XLWorkbook(invoice)
+                       Assert.Equal({"2024/12/15", "りんご ※", "3", "1500", "4500", today, today, ""},
+                                    {"表題", "件名", "請求No", "取引先会社名", "備考", "取引日1", "取引日2", "製品名1"}.Select(Function(n) Named(book, n)))
+                   End Using
+                   Using book As New XLWorkbook(delivery)
+                       Assert.Equal({"2024/12/15", "りんご ※", "3", "1500", "4500", today, today, "N-1", "N-1"},
+                                    {"表題", "件名", "納品No", "取引先会社名", "請求元会社名", "取引日1", "取引日2", "備考1", "備考2"}.Select(Function(n) Named(book, n)))
+                   End Using
                End Sub)
     End Sub
 
