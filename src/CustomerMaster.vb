@@ -132,7 +132,7 @@ Public Class CustomerMaster
         End If
 
 
-        Cmd.ExecuteReader()
+        Cmd.ExecuteNonQuery()
         ' The list is reloaded so the saved row appears, and the form goes back to new-record
         ' entry.
         PrintListView()
@@ -174,7 +174,7 @@ Public Class CustomerMaster
                 Cmd.CommandText = "DELETE FROM ClientMaster
                                       WHERE  CompanyNo =@COMPNO"
 
-                Cmd.ExecuteReader()
+                dr = Cmd.ExecuteReader()
 
             Else
                 MsgBox("未登録データのため削除できません。")
@@ -240,6 +240,7 @@ Public Class CustomerMaster
             Else
                 TxtPhoneNumber.Text = ""
             End If
+            dr.Close()
         End If
     End Sub
 

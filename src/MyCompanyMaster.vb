@@ -84,10 +84,9 @@ Public Class MyCompanyMaster
                         End If
                     Case "SalesTaxRateNo"
                         If r(column) IsNot DBNull.Value Then
-                            ' SalesTaxRateNo holds the combo's list position, not the
-                            ' SalesTaxRateNo value. It maps back to the same rate only while the
-                            ' tax table keeps its rows and order.
-                            CmbSalesTaxRate.SelectedIndex = CType(r(column), Integer)
+                            ' SalesTaxRateNo holds the rate's number, as DataDetail reads it; -1
+                            ' matches no rate.
+                            CmbSalesTaxRate.SelectedValue = r(column)
                         Else
                             CmbSalesTaxRate.SelectedIndex = -1
                         End If
@@ -105,7 +104,7 @@ Public Class MyCompanyMaster
         Dim SqlDeleteCmd As SQLiteCommand = dbCommon.objConnect.CreateCommand()
         ' The table keeps a single row, so the old row is removed before the new one is inserted.
         SqlDeleteCmd.CommandText = "DELETE FROM MyCompanyMaster"
-        SqlDeleteCmd.ExecuteReader()
+        SqlDeleteCmd.ExecuteNonQuery()
 
         'マスタ情報挿入
         Dim SqlInsertCmd As SQLiteCommand = dbCommon.objConnect.CreateCommand()
@@ -120,10 +119,9 @@ Public Class MyCompanyMaster
         SqlInsertCmd.Parameters.Add(New SQLiteParameter("@MYFAXNUMBER", TxtMyFaxNumber.Text))
         SqlInsertCmd.Parameters.Add(New SQLiteParameter("@MYEMAILADDRESS", TxtMyEmailAddress.Text))
         SqlInsertCmd.Parameters.Add(New SQLiteParameter("@MYSTAFF", TxtMyStaff.Text))
-        ' The list position is saved, matching how it is read back. -1 is saved when no rate is
-        ' chosen.
-        SqlInsertCmd.Parameters.Add(New SQLiteParameter("@SALESTAXRATENO", CmbSalesTaxRate.SelectedIndex))
-        SqlInsertCmd.ExecuteReader()
+        ' The rate's number is saved. -1 is saved when no rate is chosen.
+        SqlInsertCmd.Parameters.Add(New SQLiteParameter("@SALESTAXRATENO", If(CmbSalesTaxRate.SelectedIndex = -1, -1, CmbSalesTaxRate.SelectedValue)))
+        SqlInsertCmd.ExecuteNonQuery()
 
         MsgBox("更新が完了しました")
     End Sub

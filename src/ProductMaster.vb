@@ -49,7 +49,7 @@ Public Class ProductMaster
         '新しい Paramaters オブジェクトを作成
         objCommand.Parameters.Add(New SQLiteParameter("@PRODUCTNO", TxtProdNo.Text))
         objCommand.Parameters.Add(New SQLiteParameter("@PRODUCTNAME", TxtProdName.Text))
-        objCommand.Parameters.Add(New SQLiteParameter("@SALESTAXRATENO", CmbTaxRate.SelectedIndex))
+        objCommand.Parameters.Add(New SQLiteParameter("@SALESTAXRATENO", CmbTaxRate.SelectedValue))
 
         '読み込み用変数定義
         Dim objReader As SQLiteDataReader
@@ -86,11 +86,12 @@ Public Class ProductMaster
             'とりあえず選択されていない場合Nullを登録
             objCommand.Parameters.Add(New SQLiteParameter("@SALESTAXRATENO", DBNull.Value))
         Else
-            objCommand.Parameters.Add(New SQLiteParameter("@SALESTAXRATENO", CmbTaxRate.SelectedIndex))
+            objCommand.Parameters.Add(New SQLiteParameter("@SALESTAXRATENO", CmbTaxRate.SelectedValue))
         End If
 
         'SQL文を実行する
         objReader = objCommand.ExecuteReader()
+        objReader.Close()
 
         '登録後商品リスト一覧を表示する
         PrintListView()
@@ -144,7 +145,7 @@ Public Class ProductMaster
                                       AND ProductNo =@PRODUCTNO"
 
                 'SQL文を実行する
-                objCommand.ExecuteReader()
+                objReader = objCommand.ExecuteReader()
             Else
                 'データが存在しない際の表示
                 MsgBox("未登録データのため削除できません。")
@@ -376,9 +377,12 @@ Public Class ProductMaster
         ' For example, 1234567 is shown as "1,234,567". MaxLength 9 limits typing only, so nine
         ' typed digits, such as 999999999, become 11 characters, which still parses as an Integer
         ' after the commas are removed.
-        If TxtPrice.Text <> "" Then
+        If TxtPrice.Text.Replace(",", "") <> "" Then
             '3けたごとのカンマをつけて文字列へ変換(今回は表示のみで元の変数は金額のみの数値)
             TxtPrice.Text = String.Format("{0:#,0}", CType(TxtPrice.Text, Long))
+        Else
+            ' Commas alone are no price.
+            TxtPrice.Clear()
         End If
     End Sub
 End Class

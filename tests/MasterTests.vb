@@ -94,4 +94,28 @@ Public Class MasterTests
                    Assert.Equal(1, Ui.Find(Of ComboBox)(f, "CmbSalesTaxRate").SelectedIndex)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub TaxRatesAreStoredByTheirNumberNotByTheirPlaceInTheList()
+        Ui.Run(Sub()
+                   Dim company = Ui.Open(Of MyCompanyMaster)()
+                   Ui.Find(Of ComboBox)(company, "CmbSalesTaxRate").SelectedIndex = 1
+                   Ui.Answer(DialogResult.OK)
+                   Ui.Click(company, "BtnUpdate")
+                   company.Close()
+                   Assert.Equal(1L, Ui.Scalar("SELECT SalesTaxRateNo FROM MyCompanyMaster"))
+                   ' Without the 0 % rate, 8 % is the first entry of the lists.
+                   Ui.Scalar("DELETE FROM SalesTaxRateMaster WHERE SalesTaxRateNo = 0")
+                   company = Ui.Open(Of MyCompanyMaster)()
+                   Assert.Equal("8", Ui.Find(Of ComboBox)(company, "CmbSalesTaxRate").Text)
+
+                   Dim f = Ui.Open(Of ProductMaster)()
+                   Ui.Click(f, "BtnClear")
+                   Ui.Find(Of TextBox)(f, "TxtProdName").Text = "ナイフ"
+                   Ui.Find(Of ComboBox)(f, "CmbTaxRate").SelectedIndex = 1
+                   Ui.Click(f, "BtnUpdate")
+                   Assert.Equal(2L, Ui.Scalar("SELECT SalesTaxRateNo FROM ProductMaster"))
+                   Assert.Equal("10", Ui.Find(Of ListView)(f, "LstProdList").Items(0).SubItems(3).Text)
+               End Sub)
+    End Sub
 End Class
