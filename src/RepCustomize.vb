@@ -120,6 +120,7 @@ Public Class RepCustomize
             ' The stored type is used directly as the list index and must be 0 to 2.
             CmbRepType.SelectedIndex = Integer.Parse(r.GetInt32(1))
             TxtRepFileName.Text = r.GetString(2)
+            r.Close()
 
         End If
 
@@ -235,6 +236,7 @@ Public Class RepCustomize
         r = command.ExecuteReader()
         ' An existing ReportConfig row decides UPDATE rather than INSERT.
         UpdFlg = r.Read()
+        r.Close()
 
         command = dbCommon.objConnect.CreateCommand()
         ' A new layout takes the next free number, for its patterns below too.
@@ -254,11 +256,11 @@ Public Class RepCustomize
                                                ReportType         = @REPTYPE,
                                                TempFileName     = @REPFNAME
                                                WHERE ReportNo = @REPNO"
-            command.ExecuteReader()
+            command.ExecuteNonQuery()
         Else
             command.CommandText =
             "INSERT INTO ReportConfig values(@REPNO,@REPNAME,@REPTYPE,@REPFNAME)"
-            command.ExecuteReader()
+            command.ExecuteNonQuery()
         End If
 
         'ItemNoの初期化
@@ -271,7 +273,7 @@ Public Class RepCustomize
         command.Parameters.Add(New SQLiteParameter("@REPNO", Integer.Parse(sRepNo)))
         command.CommandText =
         "delete from ReportOutPattern where ReportNo = @REPNO"
-        command.ExecuteReader()
+        command.ExecuteNonQuery()
 
         'データグリッドビュー更新
         For Each objrow As Object In DataGridView.Rows
@@ -298,7 +300,7 @@ Public Class RepCustomize
 
                 command.CommandText =
                 "INSERT INTO ReportOutPattern values(@REPNO,@ITEMNO,@CELLNAME,@ATTR,@OUTPUT,@DETAIL,@DETAILCNT)"
-                command.ExecuteReader()
+                command.ExecuteNonQuery()
             End If
 
             'ItemNoの値を増加
@@ -335,7 +337,7 @@ Public Class RepCustomize
                 DataGridView.Rows.Add(row(0),
                                       Integer.Parse(row(1)),
                                       row(2),
-                                      Integer.Parse(row(3)),
+                                      If(IsDBNull(row(3)), row(3), Integer.Parse(row(3))),
                                       row(4))
 
                 ' Each DB-valued row is mirrored into DataGridViewDB so its field choice can be
@@ -475,7 +477,7 @@ Public Class RepCustomize
         ' is returned, so a repeated cell name always maps to its first row.
         For i = 0 To DataGridViewDB.Rows.Count - 2      '行数取得
 
-            If DataGridViewDB.Rows(i).Cells(intCol).Value.ToString = strSearch Then
+            If DataGridViewDB.Rows(i).Cells(intCol).Value?.ToString = strSearch Then
                 SearchText = i                                          '見つかった行を返す
                 Exit Function
             End If

@@ -44,4 +44,28 @@ Public Class RepCustomizeTests
                    Assert.Equal(2, grid.Rows.Count - 1)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub DbValueChosenBeforeTheCellNameAndRowsWithoutDetailAreSavedAndShownAgain()
+        Ui.Run(Sub()
+                   Dim f = Ui.Open(Of RepCustomize)()
+                   Ui.Click(f, "BtnClear")
+                   Ui.Find(Of TextBox)(f, "TxtRepName").Text = "簡易納品書"
+                   Ui.Find(Of TextBox)(f, "TxtRepFileName").Text = "NouhinTemp.xlsx"
+                   Dim grid = Ui.Find(Of DataGridView)(f, "DataGridView"), mirror = Ui.Find(Of DataGridView)(f, "DataGridViewDB")
+                   ' DB値 before the name adds a mirror row without a name, named afterwards; 明細 stays unchosen.
+                   SlipTests.ChooseCell(grid, 0, "属性", "DB値")
+                   SlipTests.TypeCell(grid, 0, "CelName", "件名")
+                   SlipTests.TypeCell(grid, 1, "CelName", "表題")
+                   SlipTests.ChooseCell(grid, 1, "属性", "固定値")
+                   SlipTests.TypeCell(grid, 1, "OutPut", "納品書(簡易)")
+                   SlipTests.TypeCell(mirror, 0, "CellName", "件名")
+                   SlipTests.ChooseCell(mirror, 0, "DBOutput", "件名")
+                   Ui.Answer(DialogResult.OK)
+                   Ui.Click(f, "BtnUpdate")
+                   Assert.Equal("帳票設定を保存しました。", Ui.Messages.Last())
+                   Assert.Equal(2L, Ui.Scalar("SELECT COUNT(*) FROM ReportOutPattern WHERE ReportNo = 3 AND Detail IS NULL"))
+                   Assert.Equal({"件名|1|件名|", "表題|0|納品書(簡易)|"}, grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) $"{r.Cells(0).Value}|{r.Cells(1).Value}|{r.Cells(2).Value}|{r.Cells(3).Value}"))
+               End Sub)
+    End Sub
 End Class
