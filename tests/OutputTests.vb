@@ -112,6 +112,7 @@ Public Class OutputTests
                              " (4, 5, '請求元会社名', 1, '金額', 0, 0), (4, 6, '取引日', 1, '納品日', 1, 10), (4, 7, '備考', 1, '納品No', 1, 10)")
                    Dim view = Ui.Open(Of DataView)()
                    Dim invoice = Path.Combine(Ui.Folder, "invoice.xlsx"), delivery = Path.Combine(Ui.Folder, "delivery.xlsx")
+                   ' The layout lists are hidden on this screen; the test picks the custom layouts behind them.
                    Print(view, Sub(o)
                                    Ui.Find(Of ComboBox)(o, "CmbSeiRepNo").SelectedIndex = 1
                                    Ui.Find(Of ComboBox)(o, "CmbNouRepNo").SelectedIndex = 1
