@@ -194,7 +194,9 @@ Public Class OutputCheck
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
                                             sqlReadSei.Read
-                                            Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("TradingDay"), 4) & "年" & Mid(sqlReadSei("TradingDay"), 5, 2) & "月" & Strings.Right(sqlReadSei("TradingDay"), 2) & "日"
+                                            If IsDBNull(sqlReadSei("TradingDay")) = False Then
+                                                Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("TradingDay"), 4) & "年" & Mid(sqlReadSei("TradingDay"), 5, 2) & "月" & Strings.Right(sqlReadSei("TradingDay"), 2) & "日"
+                                            End If
                                         Else
                                             d = 1
                                             While sqlReadSei.Read
@@ -215,8 +217,10 @@ Public Class OutputCheck
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("ProductName")
                                             ' SalesTaxRateNo 1 is the rate labelled 8% in the tax
                                             ' cases below, so ※ marks those items.
-                                            If sqlReadSei("SalesTaxRateNo") = 1 Then
-                                                Wsheet.Cell(sqlRead("CellName").ToString).Value += " ※"
+                                            If IsDBNull(sqlReadSei("SalesTaxRateNo")) = False Then
+                                                If sqlReadSei("SalesTaxRateNo") = 1 Then
+                                                    Wsheet.Cell(sqlRead("CellName").ToString).Value += " ※"
+                                                End If
                                             End If
                                         Else
                                             d = 1
@@ -646,7 +650,9 @@ Public Class OutputCheck
 
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
                                             sqlReadSei.Read
-                                            Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("TradingDay"), 4) & "年" & Mid(sqlReadSei("TradingDay"), 5, 2) & "月" & Strings.Right(sqlReadSei("TradingDay"), 2) & "日"
+                                            If IsDBNull(sqlReadSei("TradingDay")) = False Then
+                                                Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("TradingDay"), 4) & "年" & Mid(sqlReadSei("TradingDay"), 5, 2) & "月" & Strings.Right(sqlReadSei("TradingDay"), 2) & "日"
+                                            End If
                                         Else
                                             d = 1
                                             While sqlReadSei.Read
@@ -662,8 +668,10 @@ Public Class OutputCheck
                                         If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("ProductName")
-                                            If sqlReadSei("SalesTaxRateNo") = 1 Then
-                                                Wsheet.Cell(sqlRead("CellName").ToString).Value += " ※"
+                                            If IsDBNull(sqlReadSei("SalesTaxRateNo")) = False Then
+                                                If sqlReadSei("SalesTaxRateNo") = 1 Then
+                                                    Wsheet.Cell(sqlRead("CellName").ToString).Value += " ※"
+                                                End If
                                             End If
                                         Else
                                             d = 1

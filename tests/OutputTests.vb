@@ -102,6 +102,12 @@ Public Class OutputTests
         Ui.Run(Sub()
                    SlipTests.Masters()
                    SlipTests.NewSlip("12月分")
+                   ' A second slip without lines gives null line fields.
+                   Dim empty = SlipTests.OpenSlip(0)
+                   Ui.Find(Of ComboBox)(empty, "CmbCustomerName").SelectedIndex = 1
+                   Ui.Answer(DialogResult.OK)
+                   Ui.Click(empty, "BtnUpd")
+                   empty.Close()
                    Ui.Scalar("UPDATE SeikyuData SET PayLimit = NULL")
                    Ui.Scalar("INSERT INTO ReportConfig VALUES(3, '一行請求書', 0, 'SeikyuTemp.xlsx'), (4, '一行納品書', 1, 'NouhinTemp.xlsx')")
                    ' Detail 0 rows write the first line into a header cell; Detail 1 rows fill the
@@ -112,6 +118,7 @@ Public Class OutputTests
                              " (4, 5, '請求元会社名', 1, '金額', 0, 0), (4, 6, '取引日', 1, '納品日', 1, 10), (4, 7, '備考', 1, '納品No', 1, 10)")
                    Dim view = Ui.Open(Of DataView)()
                    Dim invoice = Path.Combine(Ui.Folder, "invoice.xlsx"), delivery = Path.Combine(Ui.Folder, "delivery.xlsx")
+                   Dim emptyInvoice = Path.Combine(Ui.Folder, "invoice2.xlsx"), emptyDelivery = Path.Combine(Ui.Folder, "delivery2.xlsx")
                    ' The layout lists are hidden on this screen; the test picks the custom layouts behind them.
                    Print(view, Sub(o)
                                    Ui.Find(Of ComboBox)(o, "CmbSeiRepNo").SelectedIndex = 1
@@ -120,6 +127,8 @@ Public Class OutputTests
                                    Ui.Find(Of CheckBox)(o, "ChkNouOutput").Checked = True
                                    Ui.AnswerFile(invoice)
                                    Ui.AnswerFile(delivery)
+                                   Ui.AnswerFile(emptyInvoice)
+                                   Ui.AnswerFile(emptyDelivery)
                                    Ui.Answer(DialogResult.No)
                                    Ui.Click(o, "BtnOutput")
                                End Sub)
@@ -132,6 +141,11 @@ Public Class OutputTests
                        Assert.Equal({"2024/12/15", "りんご ※", "3", "1500", "4500", today, today, "N-1", "N-1"},
                                     {"表題", "件名", "納品No", "取引先会社名", "請求元会社名", "取引日1", "取引日2", "備考1", "備考2"}.Select(Function(n) Named(book, n)))
                    End Using
+                   For Each file In {emptyInvoice, emptyDelivery}
+                       Using book As New XLWorkbook(file)
+                           Assert.Equal({"", "", today}, {"表題", "件名", "取引日1"}.Select(Function(n) Named(book, n)))
+                       End Using
+                   Next
                End Sub)
     End Sub
 
