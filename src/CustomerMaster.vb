@@ -255,18 +255,18 @@ Public Class CustomerMaster
     End Sub
 
 
-    Private Sub Cntrol_Enter(sender As Object, e As EventArgs) Handles BtnDelete.Enter, BtnUpdate.Enter, BtnBack.Enter, BtnClear.Enter,
+    Private Sub Control_Enter(sender As Object, e As EventArgs) Handles BtnDelete.Enter, BtnUpdate.Enter, BtnBack.Enter, BtnClear.Enter,
                                                                        LstClientList.Enter,
                                                                        TxtAddress.Enter, TxtPostalCode.Enter, TxtPhoneNumber.Enter, TxtCompanyNo.Enter, TxtCompanyName.Enter, TxtStaff.Enter
 
-        Dim btn As Control
-        Dim GTxt As String
+        Dim ctrl As Control
+        Dim sGuide As String
 
-        btn = CType(sender, Control)
+        ctrl = CType(sender, Control)
         ' Guide text is looked up by TabIndex, so changing the tab order changes which guide each
         ' control shows.
-        GTxt = GuideCtrl.GetGuideText(Me, btn.TabIndex, 0)
-        SGuideLabel.Text = GTxt
+        sGuide = GuideCtrl.GetGuideText(Me, ctrl.TabIndex, 0)
+        SGuideLabel.Text = sGuide
     End Sub
     ''' <summary>
     ''' This works only because KeyPreview is True, so the form sees keys before the focused control
@@ -286,9 +286,9 @@ Public Class CustomerMaster
             If ListViewFlg = False Then
                 'シフトキーが押されているか調べる
                 'SelectNextControlの2番目の引数にtrueを指定すると前に移動できる
-                Dim foward As Boolean = Not (e.Modifiers = Keys.Shift)
+                Dim forward As Boolean = Not (e.Modifiers = Keys.Shift)
                 '次のコントロールを選択する
-                Me.SelectNextControl(Me.ActiveControl, foward, True, True, True)
+                Me.SelectNextControl(Me.ActiveControl, forward, True, True, True)
             End If
 
         End If

@@ -2196,7 +2196,7 @@ Public Class DataDetail
 
     End Sub
     ' Grid
-    Private Sub Cntrol_Enter(sender As Object, e As EventArgs) _
+    Private Sub Control_Enter(sender As Object, e As EventArgs) _
         Handles TxtDocNo.Enter,
         CmbCustomerName.Enter, TxtTitle.Enter, TxtSubTotal.Enter, TxtTaxTotal.Enter,
             TxtTotal.Enter, TxtSeikyuNo.Enter, TxtSeikyuNote.Enter, TxtNouhinNo.Enter,

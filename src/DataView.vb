@@ -876,17 +876,17 @@ Public Class DataView
         End If
     End Sub
 
-    Private Sub Cntrol_Enter(sender As Object, e As EventArgs) Handles CmbCustomerName.Enter, ChkSeiNoPrint.Enter, ChkNouNoPrint.Enter, DtNouPrintDayS.Enter,
+    Private Sub Control_Enter(sender As Object, e As EventArgs) Handles CmbCustomerName.Enter, ChkSeiNoPrint.Enter, ChkNouNoPrint.Enter, DtNouPrintDayS.Enter,
                                                                           DtNouPrintDayE.Enter, DtSeiPrintDayS.Enter, DtSeiPrintDayE.Enter,
                                                                           LstProdList.Enter, BtnAdd.Enter, BtnDel.Enter, BtnSearch.Enter,
                                                                           BtnPrint.Enter, BtnTotalPrint.Enter, BtnBack.Enter
-        Dim T1 As Control
+        Dim ctrl As Control
         Dim sRet As String
 
-        T1 = CType(sender, Control)
+        ctrl = CType(sender, Control)
         ' Guide text is looked up by the control's TabIndex, so changing tab order changes which
         ' text appears.
-        sRet = GetGuideText(Me, T1.TabIndex, 0)
+        sRet = GetGuideText(Me, ctrl.TabIndex, 0)
         Me.SGuideLabel.Text = sRet
     End Sub
 

@@ -112,7 +112,7 @@ Public Class LotMaster
         BtnUpdate.Enabled = CmbProdNo.SelectedIndex >= 0 And TxtLotNo.Text <> ""
     End Sub
 
-    Private Sub Cntrol_Enter(sender As Object, e As EventArgs) Handles CmbProdNo.Enter, TxtProdName.Enter, TxtLotNo.Enter, TxtPrice.Enter, BtnClear.Enter, BtnUpdate.Enter, BtnDelete.Enter, LstLotList.Enter, BtnBack.Enter
+    Private Sub Control_Enter(sender As Object, e As EventArgs) Handles CmbProdNo.Enter, TxtProdName.Enter, TxtLotNo.Enter, TxtPrice.Enter, BtnClear.Enter, BtnUpdate.Enter, BtnDelete.Enter, LstLotList.Enter, BtnBack.Enter
         SGuideLabel.Text = GuideCtrl.GetGuideText(Me, CType(sender, Control).TabIndex, 0)
     End Sub
 

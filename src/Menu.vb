@@ -83,12 +83,12 @@ Public Class Menu
     ''' <summary>
     ''' Runs on focus, so moving between buttons with the keyboard also updates the help line.
     ''' </summary>
-    Private Sub Cntrol_Enter(sender As Object, e As EventArgs) Handles BtnDataInput.Enter, BtnCustomerMaster.Enter, BtnProductMaster.Enter, BtnLotMaster.Enter, BtnMyCompanyMaster.Enter, BtnRepCustomize.Enter, BtnEnd.Enter
-        Dim conrol As Control = sender
+    Private Sub Control_Enter(sender As Object, e As EventArgs) Handles BtnDataInput.Enter, BtnCustomerMaster.Enter, BtnProductMaster.Enter, BtnLotMaster.Enter, BtnMyCompanyMaster.Enter, BtnRepCustomize.Enter, BtnEnd.Enter
+        Dim ctrl As Control = sender
         Dim guide As String
         ' The guide text is looked up by TabIndex, so changing the tab order in the designer
         ' changes which text each button shows.
-        guide = GuideCtrl.GetGuideText(Me, conrol.TabIndex, 0)
+        guide = GuideCtrl.GetGuideText(Me, ctrl.TabIndex, 0)
         SGuideLabel.Text = guide
     End Sub
 End Class

@@ -127,14 +127,14 @@ Public Class MyCompanyMaster
     End Sub
 
 
-    Private Sub Cntrol_Enter(sender As Object, e As EventArgs) Handles BtnUpdate.Enter, BtnBack.Enter, TxtMyCompanyName.Enter, TxtInvoiceNumber.Enter, TxtMyPostalCode.Enter, TxtMyAddress.Enter, TxtMyPhoneNumber.Enter, TxtMyFaxNumber.Enter, TxtMyEmailAddress.Enter, TxtMyStaff.Enter, CmbSalesTaxRate.Enter
-        Dim sGuide2 As String
-        Dim ctl2 As Control
+    Private Sub Control_Enter(sender As Object, e As EventArgs) Handles BtnUpdate.Enter, BtnBack.Enter, TxtMyCompanyName.Enter, TxtInvoiceNumber.Enter, TxtMyPostalCode.Enter, TxtMyAddress.Enter, TxtMyPhoneNumber.Enter, TxtMyFaxNumber.Enter, TxtMyEmailAddress.Enter, TxtMyStaff.Enter, CmbSalesTaxRate.Enter
+        Dim sGuide As String
+        Dim ctrl As Control
         ''コントロールオブジェクト取得
-        ctl2 = CType(sender, Control)
+        ctrl = CType(sender, Control)
         ''ステータスバーのガイド表示
-        sGuide2 = GuideCtrl.GetGuideText(Me, ctl2.TabIndex, 0)
-        SGuideLabel.Text = sGuide2
+        sGuide = GuideCtrl.GetGuideText(Me, ctrl.TabIndex, 0)
+        SGuideLabel.Text = sGuide
     End Sub
 
     Private Sub GetSalesTaxRateMaster()

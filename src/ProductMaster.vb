@@ -270,16 +270,16 @@ Public Class ProductMaster
         CmbTaxRate.SelectedIndex = -1
     End Sub
 
-    Private Sub Cntrol_Enter(sender As Object, e As EventArgs) Handles TxtProdNo.Enter, LstProdList.Enter, BtnUpdate.Enter, BtnDelete.Enter, BtnBack.Enter, BtnClear.Enter, CmbTaxRate.Enter, TxtPrice.Enter, TxtProdName.Enter
-        Dim dataCnt As Integer
-        Dim dataStr As String
+    Private Sub Control_Enter(sender As Object, e As EventArgs) Handles TxtProdNo.Enter, LstProdList.Enter, BtnUpdate.Enter, BtnDelete.Enter, BtnBack.Enter, BtnClear.Enter, CmbTaxRate.Enter, TxtPrice.Enter, TxtProdName.Enter
+        Dim iTabIndex As Integer
+        Dim sGuide As String
         'Guide表示
         Dim ctrl As Control = CType(sender, Control)
         ' TabIndex is the key for the guide text, so changing a control's TabIndex changes the
         ' guide it shows.
-        dataCnt = ctrl.TabIndex
-        dataStr = GuideCtrl.GetGuideText(Me, dataCnt, 0)
-        SGuideLabel.Text = dataStr
+        iTabIndex = ctrl.TabIndex
+        sGuide = GuideCtrl.GetGuideText(Me, iTabIndex, 0)
+        SGuideLabel.Text = sGuide
     End Sub
 
     Private Sub ProductMaster_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown

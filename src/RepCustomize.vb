@@ -380,7 +380,7 @@ Public Class RepCustomize
         End If
     End Sub
 
-    Private Sub Cntrol_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles BtnUpdate.Enter, BtnRepFileName.Enter, BtnGetCelName.Enter, DataGridView.Enter, BtnCanncel.Enter, BtnBack.Enter, BtnClear.Enter, CmbRepNo.Enter, CmbRepType.Enter, TxtRepFileName.Enter, TxtRepName.Enter
+    Private Sub Control_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles BtnUpdate.Enter, BtnRepFileName.Enter, BtnGetCelName.Enter, DataGridView.Enter, BtnCanncel.Enter, BtnBack.Enter, BtnClear.Enter, CmbRepNo.Enter, CmbRepType.Enter, TxtRepFileName.Enter, TxtRepName.Enter
         '各コントロールフォーカスイベント
         '************************************************************************************
         ' 機能    : コントロールのキーフォーカスイベント（フォーカスを設定されたコントロールのガイドラインを画面下へ表示する）
