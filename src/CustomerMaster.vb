@@ -92,7 +92,7 @@ Public Class CustomerMaster
 
         Else
             ' The new number is fetched before the insert and written back to the box.
-            compno = dbCommon.GetBrankNo(0)
+            compno = dbCommon.GetBlankNo(CLIENT_MASTER)
             Cmd.Parameters.Add(New SQLiteParameter("@COMPNO", compno))
             Cmd.CommandText =
                         "INSERT INTO ClientMaster values(@COMPNO,@COMPNAME,@STAFF,@POSTALCODE,@ADDRESS,@PHONENUMBER)"

@@ -59,7 +59,7 @@ Public Class DataDetail
         GuideCtrl.SetButtonToolTip(Me)
 
         'データセット
-        Call CreateCustmerCmb()
+        Call CreateCustomerCmb()
 
         '初期表示処理
         Call DetailDisp(giDenpyoNo)
@@ -96,8 +96,8 @@ Public Class DataDetail
         '新規作成
         If iNo = 0 Then
             Dim iNewNo As Integer
-            iNewNo = dbCommon.GetBrankNo(3)
-            ' A zero from GetBrankNo means no free slip number is left.
+            iNewNo = dbCommon.GetBlankNo(DENPYOU_DATA)
+            ' A zero from GetBlankNo means no free slip number is left.
             If iNewNo = 0 Then
                 MessageBox.Show("伝票Noの空きがありません。" & vbCrLf &
                    "不要な伝票を削除してから登録してください。",
@@ -126,7 +126,7 @@ Public Class DataDetail
             '取引先
             iCompanyNo = GetCompanyNo(iNo)
             iIndex = -1
-            ' giCompanyNo(i) belongs to combo item i + 1; see CreateCustmerCmb.
+            ' giCompanyNo(i) belongs to combo item i + 1; see CreateCustomerCmb.
             For i = 0 To UBound(giCompanyNo)
                 If iCompanyNo = giCompanyNo(i) Then
                     iIndex = i
@@ -154,7 +154,7 @@ Public Class DataDetail
         giDenpyoNo = iNo
     End Sub
 
-    Private Function CreateCustmerCmb() As Boolean
+    Private Function CreateCustomerCmb() As Boolean
         '/* 処理概要 /*
         '得意先も象をコンボボックスにセット
 
@@ -1869,7 +1869,7 @@ Public Class DataDetail
         If iRetCheck >= 0 Then
             ' The duplicate-number check applies only to a new slip, where giDenpyoNo is 0. An
             ' existing slip keeps its own number, and its number box is disabled.
-            If giDenpyoNo <= 0 AndAlso dbCommon.IsExistNo(3, iNo) Then
+            If giDenpyoNo <= 0 AndAlso dbCommon.IsExistNo(DENPYOU_DATA, iNo) Then
                 iRetCheck = -2
             End If
         End If
@@ -1887,7 +1887,7 @@ Public Class DataDetail
 
     End Function
 
-    Private Function GetBrankDocNo() As Integer
+    Private Function GetBlankDocNo() As Integer
         Dim iRet As Integer = 1
 
         Dim strSQL As String = ""

@@ -362,7 +362,7 @@ Public Class DataView
     Private Sub DataView_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call SetButtonToolTip(Me)
         '顧客コンボ作成
-        CreateCustmerCmb()
+        CreateCustomerCmb()
         '一覧表示
         DataDisplay()
         ' The border is fixed after loading so the window cannot be resized.
@@ -541,7 +541,7 @@ Public Class DataView
     '   引数：なし
     '   戻値: なし
     '---------------------------------------------------------------------------------------
-    Private Function CreateCustmerCmb() As Boolean
+    Private Function CreateCustomerCmb() As Boolean
         Dim sql As String = ""
         Dim reader As SQLiteDataReader
         Dim i As Integer
@@ -571,7 +571,7 @@ Public Class DataView
         Loop
         reader.Close()
 
-        CreateCustmerCmb = True
+        CreateCustomerCmb = True
     End Function
 
     Private Sub BtnSearch_Click(sender As Object, e As EventArgs) Handles BtnSearch.Click

@@ -64,10 +64,10 @@ Public Class ProductMaster
         Else
             '新規追加の際のSQL文、
             '欠番No取得
-            Dim Nno As Integer
-            Nno = GetBrankNo(1)
+            Dim iNewNo As Integer
+            iNewNo = GetBlankNo(PRODUCT_MASTER)
             'パラメータにNoを追加
-            objCommand.Parameters.Add(New SQLiteParameter("@PRODUCTNO", Nno))
+            objCommand.Parameters.Add(New SQLiteParameter("@PRODUCTNO", iNewNo))
             'Productマスタに追加
             objCommand.CommandText = "INSERT INTO ProductMaster values(@PRODUCTNO,@PRODUCTNAME,@PRICE, @SALESTAXRATENO)"
 

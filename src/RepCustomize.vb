@@ -242,7 +242,7 @@ Public Class RepCustomize
         ' A new layout takes the next free number, for its patterns below too.
         Dim sRepNo As String = CmbRepNo.Text.Substring(0, CmbRepNo.Text.IndexOf("："))
         If sRepNo = "9999" Then
-            sRepNo = CStr(dbCommon.GetBrankNo(4))
+            sRepNo = CStr(dbCommon.GetBlankNo(REPORT_CONFIG))
         End If
         command.Parameters.Add(New SQLiteParameter("@REPNO", sRepNo))
         command.Parameters.Add(New SQLiteParameter("@REPNAME", TxtRepName.Text))

@@ -79,7 +79,7 @@ Public Class dbCommon
     ''' Returns the smallest free key counting up from 1 by walking keys in order. Keys 1, 2, 4 give
     ''' 3; keys 1, 2, 3 give 4.
     ''' </summary>
-    Public Shared Function GetBrankNo(iDataType As Integer) As Integer
+    Public Shared Function GetBlankNo(iDataType As Integer) As Integer
         Dim iResult As Integer = 1
         Dim sSql As String = ""
 

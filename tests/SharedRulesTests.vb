@@ -4,13 +4,13 @@ Public Class SharedRulesTests
     <Fact>
     Public Sub BlankNumberIsTheSmallestFreeOneAndZeroWhenFull()
         Ui.Run(Sub()
-                   Assert.Equal(1, dbCommon.GetBrankNo(dbCommon.CLIENT_MASTER))
+                   Assert.Equal(1, dbCommon.GetBlankNo(dbCommon.CLIENT_MASTER))
                    Ui.Scalar("INSERT INTO ClientMaster(CompanyNo) VALUES(1), (2), (4)")
-                   Assert.Equal(3, dbCommon.GetBrankNo(dbCommon.CLIENT_MASTER))
+                   Assert.Equal(3, dbCommon.GetBlankNo(dbCommon.CLIENT_MASTER))
                    Assert.True(dbCommon.IsExistNo(dbCommon.CLIENT_MASTER, 4))
                    Assert.False(dbCommon.IsExistNo(dbCommon.CLIENT_MASTER, 3))
                    Ui.Scalar("WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 9999) INSERT OR IGNORE INTO ClientMaster(CompanyNo) SELECT i FROM n")
-                   Assert.Equal(0, dbCommon.GetBrankNo(dbCommon.CLIENT_MASTER))
+                   Assert.Equal(0, dbCommon.GetBlankNo(dbCommon.CLIENT_MASTER))
                End Sub)
     End Sub
 
