@@ -30,9 +30,9 @@ Partial Class RepCustomize
         Me.TxtRepName = New System.Windows.Forms.TextBox()
         Me.TxtRepFileName = New System.Windows.Forms.TextBox()
         Me.BtnRepFileName = New System.Windows.Forms.Button()
-        Me.BtnGetCelName = New System.Windows.Forms.Button()
+        Me.BtnGetCellName = New System.Windows.Forms.Button()
         Me.BtnUpdate = New System.Windows.Forms.Button()
-        Me.BtnCanncel = New System.Windows.Forms.Button()
+        Me.BtnCancel = New System.Windows.Forms.Button()
         Me.BtnBack = New System.Windows.Forms.Button()
         Me.CmbRepNo = New System.Windows.Forms.ComboBox()
         Me.CmbRepType = New System.Windows.Forms.ComboBox()
@@ -84,16 +84,16 @@ Partial Class RepCustomize
         Me.BtnRepFileName.Text = "…"
         Me.BtnRepFileName.UseVisualStyleBackColor = True
         '
-        'BtnGetCelName
+        'BtnGetCellName
         '
-        Me.BtnGetCelName.Font = New System.Drawing.Font("Yu Gothic UI", 13.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.BtnGetCelName.Location = New System.Drawing.Point(632, 342)
-        Me.BtnGetCelName.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
-        Me.BtnGetCelName.Name = "BtnGetCelName"
-        Me.BtnGetCelName.Size = New System.Drawing.Size(180, 50)
-        Me.BtnGetCelName.TabIndex = 6
-        Me.BtnGetCelName.Text = "セル名称取得"
-        Me.BtnGetCelName.UseVisualStyleBackColor = True
+        Me.BtnGetCellName.Font = New System.Drawing.Font("Yu Gothic UI", 13.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.BtnGetCellName.Location = New System.Drawing.Point(632, 342)
+        Me.BtnGetCellName.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
+        Me.BtnGetCellName.Name = "BtnGetCellName"
+        Me.BtnGetCellName.Size = New System.Drawing.Size(180, 50)
+        Me.BtnGetCellName.TabIndex = 6
+        Me.BtnGetCellName.Text = "セル名称取得"
+        Me.BtnGetCellName.UseVisualStyleBackColor = True
         '
         'BtnUpdate
         '
@@ -106,16 +106,16 @@ Partial Class RepCustomize
         Me.BtnUpdate.Text = "更新 (&U)"
         Me.BtnUpdate.UseVisualStyleBackColor = True
         '
-        'BtnCanncel
+        'BtnCancel
         '
-        Me.BtnCanncel.Font = New System.Drawing.Font("Yu Gothic UI", 13.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.BtnCanncel.Location = New System.Drawing.Point(820, 474)
-        Me.BtnCanncel.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
-        Me.BtnCanncel.Name = "BtnCanncel"
-        Me.BtnCanncel.Size = New System.Drawing.Size(140, 46)
-        Me.BtnCanncel.TabIndex = 9
-        Me.BtnCanncel.Text = "キャンセル"
-        Me.BtnCanncel.UseVisualStyleBackColor = True
+        Me.BtnCancel.Font = New System.Drawing.Font("Yu Gothic UI", 13.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.BtnCancel.Location = New System.Drawing.Point(820, 474)
+        Me.BtnCancel.Margin = New System.Windows.Forms.Padding(4, 3, 4, 3)
+        Me.BtnCancel.Name = "BtnCancel"
+        Me.BtnCancel.Size = New System.Drawing.Size(140, 46)
+        Me.BtnCancel.TabIndex = 9
+        Me.BtnCancel.Text = "キャンセル"
+        Me.BtnCancel.UseVisualStyleBackColor = True
         '
         'BtnBack
         '
@@ -341,10 +341,10 @@ Partial Class RepCustomize
         Me.Controls.Add(Me.CmbRepType)
         Me.Controls.Add(Me.CmbRepNo)
         Me.Controls.Add(Me.BtnBack)
-        Me.Controls.Add(Me.BtnCanncel)
+        Me.Controls.Add(Me.BtnCancel)
         Me.Controls.Add(Me.BtnUpdate)
         Me.Controls.Add(Me.DataGridView)
-        Me.Controls.Add(Me.BtnGetCelName)
+        Me.Controls.Add(Me.BtnGetCellName)
         Me.Controls.Add(Me.BtnRepFileName)
         Me.Controls.Add(Me.TxtRepFileName)
         Me.Controls.Add(Me.TxtRepName)
@@ -363,10 +363,10 @@ Partial Class RepCustomize
     Friend WithEvents TxtRepName As TextBox
     Friend WithEvents TxtRepFileName As TextBox
     Friend WithEvents BtnRepFileName As Button
-    Friend WithEvents BtnGetCelName As Button
+    Friend WithEvents BtnGetCellName As Button
     Friend WithEvents DataGridView As DataGridViewEx
     Friend WithEvents BtnUpdate As Button
-    Friend WithEvents BtnCanncel As Button
+    Friend WithEvents BtnCancel As Button
     Friend WithEvents BtnBack As Button
     Friend WithEvents CmbRepNo As ComboBox
     Friend WithEvents CmbRepType As ComboBox

@@ -22,26 +22,26 @@ Public Class RepCustomize
         CmbRepType.SelectedIndex = 0
 
         '変数宣言
-        Dim atribute As DataTable = New DataTable()
+        Dim attribute As DataTable = New DataTable()
         Dim dRow As DataRow
         Dim detail As DataTable = New DataTable()
         Dim DRow2 As DataRow
 
         '属性・明細カラム名設定
-        atribute.Columns.Add("コード", GetType(Integer))
-        atribute.Columns.Add("属性", GetType(String))
+        attribute.Columns.Add("コード", GetType(Integer))
+        attribute.Columns.Add("属性", GetType(String))
         detail.Columns.Add("コード", GetType(Integer))
         detail.Columns.Add("明細", GetType(String))
 
         'データ追加処理
-        dRow = atribute.NewRow()
+        dRow = attribute.NewRow()
         dRow("コード") = 0
         dRow("属性") = "固定値"
-        atribute.Rows.Add(dRow)
-        dRow = atribute.NewRow()
+        attribute.Rows.Add(dRow)
+        dRow = attribute.NewRow()
         dRow("コード") = 1
         dRow("属性") = "DB値"
-        atribute.Rows.Add(dRow)
+        attribute.Rows.Add(dRow)
         DRow2 = detail.NewRow()
         DRow2("コード") = 0
         DRow2("明細") = "なし"
@@ -54,7 +54,7 @@ Public Class RepCustomize
         '新規カラムを作成
         Dim comboBoxColumn = New DataGridViewComboBoxColumn()
         comboBoxColumn.DataPropertyName = "Attribute"
-        comboBoxColumn.DataSource = atribute
+        comboBoxColumn.DataSource = attribute
         comboBoxColumn.ValueMember = "コード"
         comboBoxColumn.DisplayMember = "属性"
         'カラムを追加
@@ -118,7 +118,7 @@ Public Class RepCustomize
 
             TxtRepName.Text = r.GetString(0)
             ' The stored type is used directly as the list index and must be 0 to 2.
-            CmbRepType.SelectedIndex = Integer.Parse(r.GetInt32(1))
+            CmbRepType.SelectedIndex = r.GetInt32(1)
             TxtRepFileName.Text = r.GetString(2)
             r.Close()
 
@@ -134,18 +134,18 @@ Public Class RepCustomize
             TxtRepFileName.Enabled = False
             BtnRepFileName.Enabled = False
             DataGridView.Enabled = False
-            BtnGetCelName.Enabled = False
+            BtnGetCellName.Enabled = False
             BtnUpdate.Enabled = False
-            BtnCanncel.Enabled = False
+            BtnCancel.Enabled = False
         Else
             CmbRepType.Enabled = True
             TxtRepName.Enabled = True
             TxtRepFileName.Enabled = True
             BtnRepFileName.Enabled = True
             DataGridView.Enabled = True
-            BtnGetCelName.Enabled = True
+            BtnGetCellName.Enabled = True
             BtnUpdate.Enabled = True
-            BtnCanncel.Enabled = True
+            BtnCancel.Enabled = True
         End If
 
     End Sub
@@ -163,7 +163,7 @@ Public Class RepCustomize
 
     End Sub
 
-    Private Sub BtnGetCelName_Click(sender As Object, e As EventArgs) Handles BtnGetCelName.Click
+    Private Sub BtnGetCellName_Click(sender As Object, e As EventArgs) Handles BtnGetCellName.Click
         ' No is the default button because Yes clears every row of the grid.
         Dim result As DialogResult =
         MessageBox.Show("カスタマイズ設定を削除し、XLSファイルから名前定義を取得します。" & vbCrLf &
@@ -373,14 +373,14 @@ Public Class RepCustomize
 
     End Sub
 
-    Private Sub BtnCanncel_Click(sender As Object, e As EventArgs) Handles BtnCanncel.Click
+    Private Sub BtnCancel_Click(sender As Object, e As EventArgs) Handles BtnCancel.Click
         Dim result As Integer = MsgBox("編集をキャンセルします。よろしいですか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question)
         If result = MsgBoxResult.Yes Then
             Call GridUpdate()
         End If
     End Sub
 
-    Private Sub Control_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles BtnUpdate.Enter, BtnRepFileName.Enter, BtnGetCelName.Enter, DataGridView.Enter, BtnCanncel.Enter, BtnBack.Enter, BtnClear.Enter, CmbRepNo.Enter, CmbRepType.Enter, TxtRepFileName.Enter, TxtRepName.Enter
+    Private Sub Control_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles BtnUpdate.Enter, BtnRepFileName.Enter, BtnGetCellName.Enter, DataGridView.Enter, BtnCancel.Enter, BtnBack.Enter, BtnClear.Enter, CmbRepNo.Enter, CmbRepType.Enter, TxtRepFileName.Enter, TxtRepName.Enter
         '各コントロールフォーカスイベント
         '************************************************************************************
         ' 機能    : コントロールのキーフォーカスイベント（フォーカスを設定されたコントロールのガイドラインを画面下へ表示する）
@@ -438,7 +438,7 @@ Public Class RepCustomize
     End Sub
     Private Sub AddDataGridViewDB()
 
-        Dim row, column, r, c
+        Dim row, column
 
         Try
             row = DataGridView.SelectedCells(0).RowIndex
@@ -448,20 +448,17 @@ Public Class RepCustomize
             Exit Sub
         End Try
 
-        r = row
-        c = column
-
-        If c = 1 Then
+        If column = 1 Then
             ' This is the same rule as the combo handler, but applied to the committed value: 0
             ' drops the mirror row and 1 adds one.
-            If DataGridView.Rows(r).Cells.Item(c).Value = 0 Then
+            If DataGridView.Rows(row).Cells.Item(column).Value = 0 Then
                 If SearchText(DataGridView.Rows(DataGridView.SelectedCells(0).RowIndex).Cells(0).Value, 0) <> -1 Then
                     DataGridViewDB.Rows.RemoveAt(SearchText(DataGridView.Rows(DataGridView.SelectedCells(0).RowIndex).Cells(0).Value, 0))
                 End If
             End If
-            If DataGridView.Rows(r).Cells.Item(c).Value = 1 Then
+            If DataGridView.Rows(row).Cells.Item(column).Value = 1 Then
                 If SearchText(DataGridView.Rows(DataGridView.SelectedCells(0).RowIndex).Cells(0).Value, 0) = -1 Then
-                    DataGridViewDB.Rows.Add(DataGridView.Rows(r).Cells(0).Value, "製品名")
+                    DataGridViewDB.Rows.Add(DataGridView.Rows(row).Cells(0).Value, "製品名")
                 End If
             End If
         End If
@@ -513,7 +510,7 @@ Public Class RepCustomize
     Private Sub dataGridViewComboBox_SelectedIndexChanged(sender As Object, e As EventArgs)
 
         Dim comboBox As DataGridViewComboBoxEditingControl = CType(sender, DataGridViewComboBoxEditingControl)
-        Dim row, column, r
+        Dim row, column
 
         Try
             row = DataGridView.SelectedCells(0).RowIndex
@@ -523,10 +520,8 @@ Public Class RepCustomize
             Exit Sub
         End Try
 
-        r = row
-
         If column = 1 Then
-            ' Index 0 is 固定値 and index 1 is DB値, following the row order of the atribute table
+            ' Index 0 is 固定値 and index 1 is DB値, following the row order of the attribute table
             ' built in Load. Fixed rows drop their mirror row in DataGridViewDB, and DB rows gain
             ' one.
             If comboBox.SelectedIndex = 0 Then
@@ -538,7 +533,7 @@ Public Class RepCustomize
                 If SearchText(DataGridView.Rows(DataGridView.SelectedCells(0).RowIndex).Cells(0).Value, 0) = -1 Then
                     ' The default "製品名" must stay one of the DBOutput items, or the combo cell
                     ' cannot show it.
-                    DataGridViewDB.Rows.Add(DataGridView.Rows(r).Cells(0).Value, "製品名")
+                    DataGridViewDB.Rows.Add(DataGridView.Rows(row).Cells(0).Value, "製品名")
                 End If
             End If
         End If

@@ -15,7 +15,7 @@ Public Class RepCustomizeTests
                    Ui.Find(Of TextBox)(f, "TxtRepName").Text = "簡易請求書"
                    Ui.Find(Of TextBox)(f, "TxtRepFileName").Text = "SeikyuTemp.xlsx"
                    Ui.Answer(DialogResult.Yes)
-                   Ui.Click(f, "BtnGetCelName")
+                   Ui.Click(f, "BtnGetCellName")
                    Dim names = grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToList()
                    Assert.Equal(69, names.Count)
                    Assert.Contains("製品名10", names)
@@ -40,7 +40,7 @@ Public Class RepCustomizeTests
 
                    grid.Rows.RemoveAt(0)
                    Ui.Answer(DialogResult.Yes)
-                   Ui.Click(f, "BtnCanncel")
+                   Ui.Click(f, "BtnCancel")
                    Assert.Equal(2, grid.Rows.Count - 1)
                End Sub)
     End Sub
