@@ -36,7 +36,7 @@ Partial Class DataView
         Me.Label4 = New System.Windows.Forms.Label()
         Me.BtnPrint = New System.Windows.Forms.Button()
         Me.BtnTotalPrint = New System.Windows.Forms.Button()
-        Me.LstProdList = New System.Windows.Forms.ListView()
+        Me.LstDenpyoList = New System.Windows.Forms.ListView()
         Me.DocNo = New System.Windows.Forms.ColumnHeader()
         Me.Subject = New System.Windows.Forms.ColumnHeader()
         Me.CustomerName = New System.Windows.Forms.ColumnHeader()
@@ -96,15 +96,15 @@ Partial Class DataView
         Me.BtnTotalPrint.Text = "合計表印刷 (&G)"
         Me.BtnTotalPrint.UseVisualStyleBackColor = True
         '
-        'LstProdList
+        'LstDenpyoList
         '
-        Me.LstProdList.Activation = System.Windows.Forms.ItemActivation.OneClick
-        Me.LstProdList.CheckBoxes = True
-        Me.LstProdList.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.DocNo, Me.Subject, Me.CustomerName, Me.SeiPrintDay, Me.NouPrintDay})
-        Me.LstProdList.Font = New System.Drawing.Font("Yu Gothic UI", 10.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.LstProdList.FullRowSelect = True
-        Me.LstProdList.GridLines = True
-        Me.LstProdList.HideSelection = False
+        Me.LstDenpyoList.Activation = System.Windows.Forms.ItemActivation.OneClick
+        Me.LstDenpyoList.CheckBoxes = True
+        Me.LstDenpyoList.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.DocNo, Me.Subject, Me.CustomerName, Me.SeiPrintDay, Me.NouPrintDay})
+        Me.LstDenpyoList.Font = New System.Drawing.Font("Yu Gothic UI", 10.8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.LstDenpyoList.FullRowSelect = True
+        Me.LstDenpyoList.GridLines = True
+        Me.LstDenpyoList.HideSelection = False
         ListViewItem1.StateImageIndex = 0
         ListViewItem2.StateImageIndex = 0
         ListViewItem3.StateImageIndex = 0
@@ -115,15 +115,15 @@ Partial Class DataView
         ListViewItem8.StateImageIndex = 0
         ListViewItem9.StateImageIndex = 0
         ListViewItem10.StateImageIndex = 0
-        Me.LstProdList.Items.AddRange(New System.Windows.Forms.ListViewItem() {ListViewItem1, ListViewItem2, ListViewItem3, ListViewItem4, ListViewItem5, ListViewItem6, ListViewItem7, ListViewItem8, ListViewItem9, ListViewItem10})
-        Me.LstProdList.Location = New System.Drawing.Point(16, 262)
-        Me.LstProdList.Margin = New System.Windows.Forms.Padding(4)
-        Me.LstProdList.MultiSelect = False
-        Me.LstProdList.Name = "LstProdList"
-        Me.LstProdList.Size = New System.Drawing.Size(1160, 328)
-        Me.LstProdList.TabIndex = 8
-        Me.LstProdList.UseCompatibleStateImageBehavior = False
-        Me.LstProdList.View = System.Windows.Forms.View.Details
+        Me.LstDenpyoList.Items.AddRange(New System.Windows.Forms.ListViewItem() {ListViewItem1, ListViewItem2, ListViewItem3, ListViewItem4, ListViewItem5, ListViewItem6, ListViewItem7, ListViewItem8, ListViewItem9, ListViewItem10})
+        Me.LstDenpyoList.Location = New System.Drawing.Point(16, 262)
+        Me.LstDenpyoList.Margin = New System.Windows.Forms.Padding(4)
+        Me.LstDenpyoList.MultiSelect = False
+        Me.LstDenpyoList.Name = "LstDenpyoList"
+        Me.LstDenpyoList.Size = New System.Drawing.Size(1160, 328)
+        Me.LstDenpyoList.TabIndex = 8
+        Me.LstDenpyoList.UseCompatibleStateImageBehavior = False
+        Me.LstDenpyoList.View = System.Windows.Forms.View.Details
         '
         'DocNo
         '
@@ -390,7 +390,7 @@ Partial Class DataView
         Me.Controls.Add(Me.GbxSaerch)
         Me.Controls.Add(Me.BtnDel)
         Me.Controls.Add(Me.BtnAdd)
-        Me.Controls.Add(Me.LstProdList)
+        Me.Controls.Add(Me.LstDenpyoList)
         Me.Controls.Add(Me.BtnTotalPrint)
         Me.Controls.Add(Me.BtnPrint)
         Me.Controls.Add(Me.Label4)
@@ -411,7 +411,7 @@ Partial Class DataView
     Friend WithEvents Label4 As Label
     Friend WithEvents BtnPrint As Button
     Friend WithEvents BtnTotalPrint As Button
-    Friend WithEvents LstProdList As ListView
+    Friend WithEvents LstDenpyoList As ListView
     Friend WithEvents DocNo As ColumnHeader
     Friend WithEvents Subject As ColumnHeader
     Friend WithEvents CustomerName As ColumnHeader

@@ -9,7 +9,7 @@ Public Class DataView
     Public Property RowFilter
     Private DenpyoCnt As Integer
 
-    Private Sub LstProdList_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles LstProdList.MouseDoubleClick
+    Private Sub LstDenpyoList_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles LstDenpyoList.MouseDoubleClick
         CallDetailView()
         ' The flag is cleared once the detail screen closes, so the next single click is not
         ' reversed by ItemCheck.
@@ -26,14 +26,14 @@ Public Class DataView
         Dim iDocNo As Integer
         DtList = New DataDetail
         '未選択エラーチェック
-        If LstProdList.SelectedItems.Count = 0 Then
+        If LstDenpyoList.SelectedItems.Count = 0 Then
             MessageBox.Show("伝票データが選択されていません。" & ControlChars.CrLf &
                             "一覧リストから参照、編集するデータを選択してください。",
                             "データ未選択エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
         '伝票№設定
-        aTemp = Me.LstProdList.SelectedItems.Item(0).Text
+        aTemp = Me.LstDenpyoList.SelectedItems.Item(0).Text
         Try
             ' Text that does not parse falls back to 0, the same value BtnAdd passes for a new
             ' slip.
@@ -82,11 +82,9 @@ Public Class DataView
     '---------------------------------------------------------------------------------------
     Private Sub BtnDel_Click(sender As Object, e As EventArgs) Handles BtnDel.Click
         Dim iDocNo As Integer
-        Dim sDocNo As String
         Dim sDenpyouName As String
-        Dim iNumDocNo As Integer
         '未選択エラーチェック
-        If LstProdList.SelectedItems.Count = 0 Then
+        If LstDenpyoList.SelectedItems.Count = 0 Then
             MessageBox.Show("伝票データが選択されていません。" & ControlChars.CrLf &
                                 "一覧リストから削除するデータを選択してください。",
                             "データ未選択エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -94,17 +92,12 @@ Public Class DataView
         End If
         '選択伝票情報取得
         '件名
-        sDenpyouName = LstProdList.SelectedItems.Item(0).SubItems(1).Text
+        sDenpyouName = LstDenpyoList.SelectedItems.Item(0).SubItems(1).Text
         '伝票№(数値)
-        iDocNo = CInt((LstProdList.SelectedItems.Item(0).Text))
-        Try
-            iNumDocNo = Integer.Parse(CStr(iDocNo))
-        Catch ex As Exception
-            Exit Sub
-        End Try
+        iDocNo = CInt(LstDenpyoList.SelectedItems.Item(0).Text)
         '削除確認
         If MessageBox.Show("選択した伝票を削除しますか？" & ControlChars.CrLf & ControlChars.CrLf & "伝票No：" & Format(iDocNo, "00000") & ControlChars.CrLf & "件名：" & sDenpyouName, "削除確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
-            If DataDelete(iNumDocNo) Then
+            If DataDelete(iDocNo) Then
                 MessageBox.Show("削除しました。", "削除完了", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show("削除に失敗しました。", "削除失敗", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -172,7 +165,6 @@ Public Class DataView
     '----------------------------------------------------------------------------------------
     Private Function DenpyouDataDelete(iDocNo) As Boolean
         Dim bRet As Boolean = False
-        Dim sqlError As SQLiteException = Nothing
         Dim objCmd As SQLiteCommand = objConnect.CreateCommand()
         Try
             Dim sql As String = ""
@@ -196,7 +188,6 @@ Public Class DataView
     '----------------------------------------------------------------------------------------
     Private Function MeisaiDataDelete(iDocNo) As Boolean
         Dim bRet As Boolean = False
-        Dim sqlError As SQLiteException = Nothing
         Dim objCmd As SQLiteCommand = objConnect.CreateCommand()
         Try
             Dim sql As String = ""
@@ -219,7 +210,6 @@ Public Class DataView
     '----------------------------------------------------------------------------------------
     Private Function SeikyuDataDelete(iDocNo) As Boolean
         Dim bRet As Boolean = False
-        Dim sqlError As SQLiteException = Nothing
         Dim objCmd As SQLiteCommand = objConnect.CreateCommand()
         Try
             Dim sql As String = ""
@@ -243,7 +233,6 @@ Public Class DataView
     '----------------------------------------------------------------------------------------
     Private Function NouhinDataDelete(iDocNo) As Boolean
         Dim bRet As Boolean = False
-        Dim sqlError As SQLiteException = Nothing
         Dim objCmd As SQLiteCommand = objConnect.CreateCommand()
         Try
             Dim sql As String = ""
@@ -267,7 +256,7 @@ Public Class DataView
     '---------------------------------------------------------------------------------------
     Private Function DataSelectedCheck() As Boolean
         Dim bRet As Boolean = False
-        If LstProdList.SelectedItems.Count >= 1 Then
+        If LstDenpyoList.SelectedItems.Count >= 1 Then
             bRet = True
         End If
 
@@ -282,7 +271,7 @@ Public Class DataView
     Private Function DataCheckedCheck() As Boolean
         Dim bRet As Boolean = False
         ' True as soon as one checked item is found.
-        For Each lstItem As ListViewItem In LstProdList.CheckedItems
+        For Each lstItem As ListViewItem In LstDenpyoList.CheckedItems
             bRet = True
             Exit For
         Next
@@ -303,7 +292,7 @@ Public Class DataView
             Exit Sub
         End If
         'チェック伝票№をリストに格納
-        For Each lstItem As ListViewItem In LstProdList.CheckedItems
+        For Each lstItem As ListViewItem In LstDenpyoList.CheckedItems
             ' Checked items are collected, not the selected one. Leading zeros are removed by the
             ' parse.
             DenpyoList.Add(Integer.Parse(lstItem.Text))
@@ -324,7 +313,7 @@ Public Class DataView
     '         e       : eventArgsクラスのインスタンス
     '   戻値: なし
     '---------------------------------------------------------------------------------------
-    Private Sub LstProdList_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles LstProdList.ItemCheck
+    Private Sub LstDenpyoList_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles LstDenpyoList.ItemCheck
         ' With CheckBoxes on, a double click also toggles the item's check box. When MouseDown has
         ' flagged a double click, the new state is reversed here, so opening a slip leaves its
         ' check as it was. This relies on MouseDown firing before ItemCheck.
@@ -344,7 +333,7 @@ Public Class DataView
     '         e       : eventArgsクラスのインスタンス
     '   戻値: なし
     '---------------------------------------------------------------------------------------
-    Private Sub LstProdList_MouseDown(sender As Object, e As MouseEventArgs) Handles LstProdList.MouseDown
+    Private Sub LstDenpyoList_MouseDown(sender As Object, e As MouseEventArgs) Handles LstDenpyoList.MouseDown
         gbDClick = False
         ' Only the second press of a double click sets the flag. Any other press clears it, so
         ' single clicks still toggle checks normally.
@@ -384,13 +373,10 @@ Public Class DataView
     '   戻値：処理成功/失敗
     '---------------------------------------------------------------------------------------
     Private Function DataDisplay(Optional bRefine As Boolean = False) As Boolean
-        Dim iDenpyouNo As Integer
-        Dim dsPaymeTable As New DataSet
-        Dim mySQLData As New SQLiteDataAdapter
+        Dim mySQLData As SQLiteDataAdapter
         Dim sql As String
         Dim SubWhere As String
         Dim column As Integer
-        Dim colName As DataColumn
         Dim ColVal As String
         Dim iRow As Integer
         Dim Table As DataTable = New DataTable
@@ -499,7 +485,7 @@ Public Class DataView
         mySQLData = New SQLiteDataAdapter(sql, objConnect)
         mySQLData.SelectCommand.Parameters.AddRange(Params.ToArray())
         mySQLData.Fill(Table)
-        LstProdList.Items.Clear()
+        LstDenpyoList.Items.Clear()
 
         iRow = 0
         For Each r As DataRow In Table.Rows
@@ -509,7 +495,7 @@ Public Class DataView
                     ' The slip number is shown zero-padded to five digits, e.g. 3 becomes "00003".
                     ' Other code reads it back with Integer.Parse or CInt.
                     ColVal = Format(r(col), "00000")
-                    LstProdList.Items.Add(ColVal, column)
+                    LstDenpyoList.Items.Add(ColVal, column)
                 Else
                     ColVal = ""
                     If column = 3 Or column = 4 Then
@@ -521,17 +507,16 @@ Public Class DataView
                     Else
                         ColVal = CStr(r(column))
                     End If
-                    LstProdList.Items(iRow).SubItems.Add(ColVal)
+                    LstDenpyoList.Items(iRow).SubItems.Add(ColVal)
 
                 End If
                 column += 1
             Next
             iRow += 1
         Next
-        iDenpyouNo = iRow
         ' DenpyoCnt is the row count of the last listing, so it follows whatever filter that
         ' listing used. BtnAdd checks it.
-        DenpyoCnt = iDenpyouNo
+        DenpyoCnt = iRow
 
         Return True
 
@@ -590,7 +575,7 @@ Public Class DataView
         Return YMD
     End Function
 
-    Private Sub LstProdList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LstProdList.SelectedIndexChanged
+    Private Sub LstDenpyoList_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LstDenpyoList.SelectedIndexChanged
 
     End Sub
 
@@ -599,8 +584,8 @@ Public Class DataView
         Dim NewName As String
         Dim newSheet As IXLWorksheet
         Dim Reader As SQLiteDataReader
-        Dim KozaSimei As String
-        Dim KouzaNo As String
+        Dim sMyCompanyName As String
+        Dim sInvoiceNumber As String
         Dim SheetCnt As Integer
 
         ' Sheet numbers come from the sheet count. With START, Template and END as the only
@@ -641,19 +626,19 @@ Public Class DataView
             End If
             .Cell("発行日").Value = Now()
 
-            KozaSimei = ""
-            KouzaNo = ""
+            sMyCompanyName = ""
+            sInvoiceNumber = ""
             sql = "SELECT MyCompanyName, InvoiceNumber FROM MyCompanyMaster"
             Command.CommandText = sql
             Reader = Command.ExecuteReader
             ' Only the first MyCompanyMaster row is used. With no row, both cells get empty
             ' strings.
             If Reader.Read Then
-                KozaSimei = CStr(Reader("MyCompanyName"))
-                KouzaNo = CStr(Reader("InvoiceNumber"))
+                sMyCompanyName = CStr(Reader("MyCompanyName"))
+                sInvoiceNumber = CStr(Reader("InvoiceNumber"))
             End If
-            .Cell("会社名").Value = KozaSimei
-            .Cell("登録番号").Value = KouzaNo
+            .Cell("会社名").Value = sMyCompanyName
+            .Cell("登録番号").Value = sInvoiceNumber
             Reader.Close()
         End With
         Return newSheet
@@ -685,10 +670,9 @@ Public Class DataView
                 Exit Sub
             End If
             Dim Command As SQLiteCommand = objConnect.CreateCommand()
-            Dim outRowS As String
-            Dim targetpath As String
+            Dim outRow As Integer
 
-            outRowS = CStr(1)
+            outRow = 1
             ' A relative template path is resolved against the current working directory.
             Using wb As XLWorkbook = New XLWorkbook(Template)
                 Dim wsSheet = wb.Worksheet(Sheetname)
@@ -696,7 +680,7 @@ Public Class DataView
 
                 ' Every slip now in the list is exported, whether checked or not, so the sheet
                 ' follows the last search.
-                For Each index In Me.LstProdList.Items
+                For Each lstItem As ListViewItem In Me.LstDenpyoList.Items
                     Dim reader As SQLiteDataReader
                     Dim ProductCnt As Integer
                     Dim outFlg As Boolean
@@ -708,7 +692,7 @@ Public Class DataView
                                       LEFT OUTER Join NouhinData On DenpyouData.DenpyouNo = NouhinData.DenpyouNo
                                       INNER join ProductMaster ON MeisaiData.ProductNo = ProductMaster.ProductNo
                                       Where DenpyouData.DenpyouNo = @DENPYONO"
-                    Command.Parameters.Add(New SQLiteParameter("@DENPYONO", Integer.Parse(index.text)))
+                    Command.Parameters.Add(New SQLiteParameter("@DENPYONO", Integer.Parse(lstItem.Text)))
                     reader = Command.ExecuteReader
                     reader.Read()
                     ProductCnt = CInt(reader("Count(*)"))
@@ -734,7 +718,7 @@ Public Class DataView
                                         INNER JOIN ProductMaster AS PM ON MD.ProductNo = PM.ProductNo
                                         LEFT OUTER JOIN LotMaster AS LM ON MD.LotNo = LM.LotNo
                                         WHERE DD.DenpyouNo = @DENPYONO"
-                    Command.Parameters.Add(New SQLiteParameter("@DENPYONO", Integer.Parse(index.text)))
+                    Command.Parameters.Add(New SQLiteParameter("@DENPYONO", Integer.Parse(lstItem.Text)))
                     reader = Command.ExecuteReader()
                     Dim iCnt = 1
                     outFlg = False
@@ -748,48 +732,48 @@ Public Class DataView
                         If iCnt = 1 Then
                             ' Cells are reached by names like "取引先" & row. The template must
                             ' define them for rows 1 to 28 on each sheet.
-                            newWs.Range(newWs.Cell("取引先" & outRowS), newWs.Cell("単価" & outRowS).MergedRange.LastCell).Merge()
-                            newWs.Range(newWs.Cell("取引先" & outRowS), newWs.Cell("金額" & outRowS).MergedRange.LastCell).Style.Border.SetTopBorder(XLBorderStyleValues.Thin)
-                            newWs.Cell("取引先" & outRowS).Value = reader("CompanyName")
-                            newWs.Cell("取引先" & outRowS).Value = newWs.Cell("取引先" & outRowS).Value + " " + reader("Title")
+                            newWs.Range(newWs.Cell("取引先" & outRow), newWs.Cell("単価" & outRow).MergedRange.LastCell).Merge()
+                            newWs.Range(newWs.Cell("取引先" & outRow), newWs.Cell("金額" & outRow).MergedRange.LastCell).Style.Border.SetTopBorder(XLBorderStyleValues.Thin)
+                            newWs.Cell("取引先" & outRow).Value = reader("CompanyName")
+                            newWs.Cell("取引先" & outRow).Value = newWs.Cell("取引先" & outRow).Value + " " + reader("Title")
                             If Not IsDBNull(reader("SeikyuPrintDate")) Then
-                                newWs.Cell("数量" & outRowS).Style.NumberFormat.Format = "yyyy/mm/dd"
+                                newWs.Cell("数量" & outRow).Style.NumberFormat.Format = "yyyy/mm/dd"
                                 ' A stored 20180401 is written as the text "2018/04/01" under a
                                 ' yyyy/mm/dd format.
-                                newWs.Cell("数量" & outRowS).Value = Strings.Left(CStr(reader("SeikyuPrintDate")), 4) & "/" & Mid(CStr(reader("SeikyuPrintDate")), 5, 2) & "/" & Strings.Right(CStr(reader("SeikyuPrintDate")), 2)
+                                newWs.Cell("数量" & outRow).Value = Strings.Left(CStr(reader("SeikyuPrintDate")), 4) & "/" & Mid(CStr(reader("SeikyuPrintDate")), 5, 2) & "/" & Strings.Right(CStr(reader("SeikyuPrintDate")), 2)
                             End If
                             If Not IsDBNull(reader("NouhinPrintDate")) Then
-                                newWs.Cell("金額" & outRowS).Style.NumberFormat.Format = "yyyy/mm/dd"
-                                newWs.Cell("金額" & outRowS).Value = Strings.Left(CStr(reader("NouhinPrintDate")), 4) & "/" & Mid(CStr(reader("NouhinPrintDate")), 5, 2) & "/" & Strings.Right(CStr(reader("NouhinPrintDate")), 2)
+                                newWs.Cell("金額" & outRow).Style.NumberFormat.Format = "yyyy/mm/dd"
+                                newWs.Cell("金額" & outRow).Value = Strings.Left(CStr(reader("NouhinPrintDate")), 4) & "/" & Mid(CStr(reader("NouhinPrintDate")), 5, 2) & "/" & Strings.Right(CStr(reader("NouhinPrintDate")), 2)
                             End If
-                            outRowS = CStr(CDbl(outRowS) + 1)
+                            outRow += 1
                         End If
                         ' Past row 28, output moves to a fresh copy of the template. A header
                         ' written on row 28 leaves its detail lines starting at row 1 of the next
                         ' sheet.
-                        If CDbl(outRowS) > 28 Then
-                            outRowS = CStr(1)
+                        If outRow > 28 Then
+                            outRow = 1
                             newWs = CreateWorkSheet(wb, wsSheet)
                         End If
-                        newWs.Cell("商品名" & outRowS).Value = reader("ProductName")
+                        newWs.Cell("商品名" & outRow).Value = reader("ProductName")
                         If Not IsDBNull(reader("SalesTaxRateNo")) _
                             AndAlso reader("SalesTaxRateNo") = 1 Then
-                            newWs.Cell("商品名" & outRowS).Value += " ※"
+                            newWs.Cell("商品名" & outRow).Value += " ※"
                         End If
-                        newWs.Cell("LotNo" & outRowS).Value = reader("LotNo")
+                        newWs.Cell("LotNo" & outRow).Value = reader("LotNo")
                         ' A lot price, when the lot exists in LotMaster, takes precedence over the
                         ' product's unit price.
                         If Not IsDBNull(reader("LotUnitPrice")) Then
-                            newWs.Cell("単価" & outRowS).Value = reader("LotUnitPrice")
+                            newWs.Cell("単価" & outRow).Value = reader("LotUnitPrice")
                         Else
-                            newWs.Cell("単価" & outRowS).Value = reader("UnitPrice")
+                            newWs.Cell("単価" & outRow).Value = reader("UnitPrice")
                         End If
-                        newWs.Cell("数量" & outRowS).Value = reader("Quantity")
-                        newWs.Cell("金額" & outRowS).Value = reader("Price")
+                        newWs.Cell("数量" & outRow).Value = reader("Quantity")
+                        newWs.Cell("金額" & outRow).Value = reader("Price")
                         If Not IsDBNull(reader("TradingDay")) Then
-                            newWs.Cell("取引日" & outRowS).Value = Strings.Left(CStr(reader("TradingDay")), 4) & "/" & Mid(CStr(reader("TradingDay")), 5, 2) & "/" & Strings.Right(CStr(reader("TradingDay")), 2)
+                            newWs.Cell("取引日" & outRow).Value = Strings.Left(CStr(reader("TradingDay")), 4) & "/" & Mid(CStr(reader("TradingDay")), 5, 2) & "/" & Strings.Right(CStr(reader("TradingDay")), 2)
                         End If
-                        outRowS = CStr(CDbl(outRowS) + 1)
+                        outRow += 1
                         iCnt += 1
                     Loop
                     reader.Close()
@@ -805,26 +789,26 @@ Public Class DataView
                                                 LEFT OUTER JOIN TaxData AS TD
                                                 ON RM.SalesTaxRateNo = TD.SalesTaxRateNo
                                                 AND TD.DenpyouNo = @DENPYONO"
-                        Command.Parameters.Add(New SQLiteParameter("@DENPYONO", Integer.Parse(index.text)))
+                        Command.Parameters.Add(New SQLiteParameter("@DENPYONO", Integer.Parse(lstItem.Text)))
                         reader = Command.ExecuteReader()
                         Do While reader.Read
                             cnt += 1
                             ' The row limit is checked before and after each tax row, so a tax row
                             ' never lands past row 28.
-                            If CDbl(outRowS) > 28 Then
-                                outRowS = CStr(1)
+                            If outRow > 28 Then
+                                outRow = 1
                                 newWs = CreateWorkSheet(wb, wsSheet)
                             End If
                             If cnt = 1 Then
-                                newWs.Range(newWs.Cell("取引先" & outRowS), newWs.Cell("金額" & outRowS).MergedRange.LastCell).Style.Border.SetTopBorder(XLBorderStyleValues.DashDot)
+                                newWs.Range(newWs.Cell("取引先" & outRow), newWs.Cell("金額" & outRow).MergedRange.LastCell).Style.Border.SetTopBorder(XLBorderStyleValues.DashDot)
                             End If
-                            newWs.Cell("LotNo" & outRowS).Value = "税額（" & reader("SalesTaxRate") & "％対象）"
-                            newWs.Cell("単価" & outRowS).Value = reader("TaxTotalTax")
-                            newWs.Cell("数量" & outRowS).Value = "小計（" & reader("SalesTaxRate") & "％対象）"
-                            newWs.Cell("金額" & outRowS).Value = reader("SubTotalTax")
-                            outRowS = CStr(CDbl(outRowS) + 1)
-                            If CDbl(outRowS) > 28 Then
-                                outRowS = CStr(1)
+                            newWs.Cell("LotNo" & outRow).Value = "税額（" & reader("SalesTaxRate") & "％対象）"
+                            newWs.Cell("単価" & outRow).Value = reader("TaxTotalTax")
+                            newWs.Cell("数量" & outRow).Value = "小計（" & reader("SalesTaxRate") & "％対象）"
+                            newWs.Cell("金額" & outRow).Value = reader("SubTotalTax")
+                            outRow += 1
+                            If outRow > 28 Then
+                                outRow = 1
                                 newWs = CreateWorkSheet(wb, wsSheet)
                             End If
                         Loop
@@ -878,7 +862,7 @@ Public Class DataView
 
     Private Sub Control_Enter(sender As Object, e As EventArgs) Handles CmbCustomerName.Enter, ChkSeiNoPrint.Enter, ChkNouNoPrint.Enter, DtNouPrintDayS.Enter,
                                                                           DtNouPrintDayE.Enter, DtSeiPrintDayS.Enter, DtSeiPrintDayE.Enter,
-                                                                          LstProdList.Enter, BtnAdd.Enter, BtnDel.Enter, BtnSearch.Enter,
+                                                                          LstDenpyoList.Enter, BtnAdd.Enter, BtnDel.Enter, BtnSearch.Enter,
                                                                           BtnPrint.Enter, BtnTotalPrint.Enter, BtnBack.Enter
         Dim ctrl As Control
         Dim sRet As String

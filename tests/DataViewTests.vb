@@ -9,7 +9,7 @@ Public Class DataViewTests
     End Sub
 
     Private Shared Function Listed(view As DataView) As String
-        Return String.Join(",", Ui.Find(Of ListView)(view, "LstProdList").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        Return String.Join(",", Ui.Find(Of ListView)(view, "LstDenpyoList").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
     End Function
 
     Private Shared Sub SetDate(view As DataView, name As String, day As Date?)
@@ -23,7 +23,7 @@ Public Class DataViewTests
         Ui.Run(Sub()
                    ThreeSlips()
                    Dim view = Ui.Open(Of DataView)()
-                   Dim items = Ui.Find(Of ListView)(view, "LstProdList").Items
+                   Dim items = Ui.Find(Of ListView)(view, "LstDenpyoList").Items
                    Assert.Equal({"00001", "件名1", "山田商事", "2024/12/01", "2024/12/01"}, items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
                    Assert.Equal({"00003", "件名3", "鈴木工業", "", ""}, items(2).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
                End Sub)
@@ -69,7 +69,7 @@ Public Class DataViewTests
                    Ui.Click(view, "BtnDel")
                    Assert.StartsWith("伝票データが選択されていません。", Ui.Messages.Last())
 
-                   Ui.Find(Of ListView)(view, "LstProdList").Items(1).Selected = True
+                   Ui.Find(Of ListView)(view, "LstDenpyoList").Items(1).Selected = True
                    Ui.Answer(DialogResult.Yes)
                    Ui.Answer(DialogResult.OK)
                    Ui.Click(view, "BtnDel")

@@ -9,7 +9,7 @@ Public Class OutputTests
 
     ''' <summary>Checks the listed slips and presses 伝票発行; the answer works the output screen.</summary>
     Private Shared Sub Print(view As DataView, answer As Action(Of OutputCheck))
-        For Each item As ListViewItem In Ui.Find(Of ListView)(view, "LstProdList").Items
+        For Each item As ListViewItem In Ui.Find(Of ListView)(view, "LstDenpyoList").Items
             item.Checked = True
         Next
         Ui.Expect(Of OutputCheck)(Sub(o)
@@ -58,7 +58,7 @@ Public Class OutputTests
                    End Using
                    Dim ymd = today.ToString("yyyyMMdd")
                    Assert.Equal($"integer{ymd}|integer{ymd}", Ui.Scalar("SELECT typeof(SeikyuPrintDate) || SeikyuPrintDate || '|' || typeof(NouhinPrintDate) || NouhinPrintDate FROM DenpyouData"))
-                   Dim item = Ui.Find(Of ListView)(view, "LstProdList").Items(0)
+                   Dim item = Ui.Find(Of ListView)(view, "LstDenpyoList").Items(0)
                    Assert.Equal(today.ToString("yyyy/MM/dd"), item.SubItems(3).Text)
                    Assert.Equal(today.ToString("yyyy/MM/dd"), item.SubItems(4).Text)
                End Sub)

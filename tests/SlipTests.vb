@@ -79,7 +79,7 @@ Public Class SlipTests
                    Ui.Click(view, "BtnAdd")
                    Assert.Equal("4500|4690|360|469|829|10019", Ui.Scalar("SELECT (SELECT SubTotalTax FROM TaxData WHERE DenpyouNo = 1 AND SalesTaxRateNo = 1) || '|' || (SELECT SubTotalTax FROM TaxData WHERE DenpyouNo = 1 AND SalesTaxRateNo = 2) || '|' || (SELECT TaxTotalTax FROM TaxData WHERE DenpyouNo = 1 AND SalesTaxRateNo = 1) || '|' || (SELECT TaxTotalTax FROM TaxData WHERE DenpyouNo = 1 AND SalesTaxRateNo = 2) || '|' || TaxTotal || '|' || Total FROM DenpyouData WHERE DenpyouNo = 1"))
                    Assert.Equal("1|1|L-01|3|4500|1|20241215", Ui.Scalar("SELECT MeisaiNo || '|' || ProductNo || '|' || LotNo || '|' || Quantity || '|' || Price || '|' || SalesTaxRateNo || '|' || TradingDay FROM MeisaiData WHERE MeisaiNo = 1"))
-                   Dim list = Ui.Find(Of ListView)(view, "LstProdList")
+                   Dim list = Ui.Find(Of ListView)(view, "LstDenpyoList")
                    Assert.Equal({"00001", "12月分", "山田商事", "", ""}, list.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
 
                    list.Items(0).Selected = True
