@@ -76,7 +76,7 @@ Public Class OutputCheck
 
         Dim getOutputList As New List(Of String)
 
-        For Each menu As Integer In DenpyoList
+        For Each denpyoNo As Integer In DenpyoList
 
             sqlCommandSei.Reset()
             sqlCommandTax.Reset()
@@ -87,7 +87,7 @@ Public Class OutputCheck
 
                 templateFile = "SeikyuTemp.xlsx"
                 sheetName = "Template"
-                fileName = "請求書_" & menu.ToString
+                fileName = "請求書_" & denpyoNo.ToString
 
                 saveFile = New SaveFileDialog
                 ' The suggested name is document type, slip number and today's yyyyMMdd, e.g. slip
@@ -112,10 +112,10 @@ Public Class OutputCheck
 
                     ' The template is opened from a relative path, so it is looked up in the
                     ' current working directory.
-                    Using Excel As New XLWorkbook(templateFile)
+                    Using wb As New XLWorkbook(templateFile)
                         ' The template must contain a sheet named Template; every value is written
                         ' to that sheet.
-                        Dim Wsheet = Excel.Worksheet(sheetName)
+                        Dim Wsheet = wb.Worksheet(sheetName)
 
                         ' The LEFT joins give at least one row for an existing slip: one for each
                         ' combination of matching MeisaiData, SeikyuData and MyCompanyMaster rows.
@@ -131,15 +131,15 @@ Public Class OutputCheck
                                       LEFT OUTER JOIN MyCompanyMaster
                                       Where DenpyouData.DenpyouNo = @DENPYONO"
                         ' The slip number is passed as a parameter, not joined into the SQL text.
-                        sqlCommandSei.Parameters.Add(New SQLiteParameter("@DENPYONO", menu))
+                        sqlCommandSei.Parameters.Add(New SQLiteParameter("@DENPYONO", denpyoNo))
                         sqlReadSei = sqlCommandSei.ExecuteReader
 
                         sqlCommandTax.CommandText = "Select * From TaxData
                                       Where DenpyouNo = @DENPYONO"
-                        sqlCommandTax.Parameters.Add(New SQLiteParameter("@DENPYONO", menu))
+                        sqlCommandTax.Parameters.Add(New SQLiteParameter("@DENPYONO", denpyoNo))
                         sqlReadTax = sqlCommandTax.ExecuteReader
 
-                        Dim d As String
+                        Dim d As Integer
 
                         d = 1
 
@@ -160,15 +160,15 @@ Public Class OutputCheck
 
                             flag = False
                             ' Only names defined on the workbook are searched.
-                            For Each inner In Excel.NamedRanges
+                            For Each namedRange In wb.NamedRanges
                                 ' A Detail 0 layout row must match a defined name exactly. A
                                 ' Detail 1 row needs its first line defined as CellName followed
                                 ' by 1, e.g. CellName "Qty" needs the name "Qty1". Under Option
                                 ' Compare Text these = tests ignore case.
-                                If sqlRead("Detail") = 0 AndAlso sqlRead("CellName") = inner.Name Then
+                                If sqlRead("Detail") = 0 AndAlso sqlRead("CellName") = namedRange.Name Then
                                     flag = True
                                     Exit For
-                                ElseIf sqlRead("Detail") = 1 AndAlso sqlRead("CellName") & 1 = inner.Name Then
+                                ElseIf sqlRead("Detail") = 1 AndAlso sqlRead("CellName") & 1 = namedRange.Name Then
                                     flag = True
                                     Exit For
                                 End If
@@ -192,7 +192,7 @@ Public Class OutputCheck
 
                                     Case "取引日"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             If IsDBNull(sqlReadSei("TradingDay")) = False Then
                                                 Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("TradingDay"), 4) & "年" & Mid(sqlReadSei("TradingDay"), 5, 2) & "月" & Strings.Right(sqlReadSei("TradingDay"), 2) & "日"
@@ -212,7 +212,7 @@ Public Class OutputCheck
 
                                     Case "製品名"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("ProductName")
                                             ' SalesTaxRateNo 1 is the rate labelled 8% in the tax
@@ -239,7 +239,7 @@ Public Class OutputCheck
 
                                     Case "数量"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Quantity")
                                         Else
@@ -252,7 +252,7 @@ Public Class OutputCheck
 
                                     Case "単価"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             If IsDBNull(sqlReadSei("LotUnitPrice")) = False Then
                                                 Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("LotUnitPrice")
@@ -276,7 +276,7 @@ Public Class OutputCheck
 
                                     Case "金額"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Price")
                                         Else
@@ -289,7 +289,7 @@ Public Class OutputCheck
 
                                     Case "取引先会社名"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             ' Header fields read one row and take their value from
                                             ' it.
                                             sqlReadSei.Read
@@ -304,7 +304,7 @@ Public Class OutputCheck
 
                                     Case "取引先担当者名"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Staff")
                                         Else
@@ -317,7 +317,7 @@ Public Class OutputCheck
 
                                     Case "請求No"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("SeikyuNo")
                                         Else
@@ -330,7 +330,7 @@ Public Class OutputCheck
 
                                     Case "請求日"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             If IsDBNull(sqlReadSei("SeikyuDate")) = False Then
                                                 Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("SeikyuDate"), 4) & "年" & Mid(sqlReadSei("SeikyuDate"), 5, 2) & "月" & Strings.Right(sqlReadSei("SeikyuDate"), 2) & "日"
@@ -347,7 +347,7 @@ Public Class OutputCheck
 
                                     Case "件名"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Title")
                                         Else
@@ -360,7 +360,7 @@ Public Class OutputCheck
 
                                     Case "支払期限"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             If IsDBNull(sqlReadSei("PayLimit")) = False Then
                                                 Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("PayLimit"), 4) & "年" & Mid(sqlReadSei("PayLimit"), 5, 2) & "月" & Strings.Right(sqlReadSei("PayLimit"), 2) & "日"
@@ -537,7 +537,7 @@ Public Class OutputCheck
                         ' holds only files actually written. Output goes to the chosen path, not
                         ' to the template.
                         fileName = saveFile.FileName
-                        Excel.SaveAs(fileName)
+                        wb.SaveAs(fileName)
                         getOutputList.Add(fileName)
 
                         ' A fresh command is used for the update so the SELECT text and its
@@ -546,7 +546,7 @@ Public Class OutputCheck
                         sqlCommandSei.CommandText = "Update DenpyouData 
                                                   Set SeikyuPrintDate = @TODAY
                                                   Where DenpyouData.DenpyouNo = @DENPYONO"
-                        sqlCommandSei.Parameters.Add(New SQLiteParameter("@DENPYONO", menu))
+                        sqlCommandSei.Parameters.Add(New SQLiteParameter("@DENPYONO", denpyoNo))
                         ' Today as yyyyMMdd text, the same eight-character form the date cells are
                         ' cut from.
                         sqlCommandSei.Parameters.Add(New SQLiteParameter("@TODAY", Date.Today.Year.ToString("0000") & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00")))
@@ -565,7 +565,7 @@ Public Class OutputCheck
 
                 templateFile = "NouhinTemp.xlsx"
                 sheetName = "Template"
-                fileName = "納品書_" & menu.ToString
+                fileName = "納品書_" & denpyoNo.ToString
 
                 saveFile = New SaveFileDialog
                 saveFile.FileName = fileName & "_" & Date.Today.Year.ToString("0000") & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00")
@@ -584,8 +584,8 @@ Public Class OutputCheck
                         Exit Sub
                     End If
 
-                    Using Excel As New XLWorkbook(templateFile)
-                        Dim Wsheet = Excel.Worksheet(sheetName)
+                    Using wb As New XLWorkbook(templateFile)
+                        Dim Wsheet = wb.Worksheet(sheetName)
 
                         sqlCommandSei = objConnect.CreateCommand
                         ' Same as the invoice query, but joins NouhinData, which supplies NouhinNo
@@ -598,16 +598,16 @@ Public Class OutputCheck
                                       LEFT OUTER join LotMaster ON MeisaiData.LotNo = LotMaster.LotNo
                                       LEFT OUTER JOIN MyCompanyMaster
                                       Where DenpyouData.DenpyouNo = @DENPYONO"
-                        sqlCommandSei.Parameters.Add(New SQLiteParameter("@DENPYONO", menu))
+                        sqlCommandSei.Parameters.Add(New SQLiteParameter("@DENPYONO", denpyoNo))
                         sqlReadSei = sqlCommandSei.ExecuteReader
 
                         sqlCommandTax = objConnect.CreateCommand
                         sqlCommandTax.CommandText = "Select * From TaxData
                                       Where DenpyouNo = @DENPYONO"
-                        sqlCommandTax.Parameters.Add(New SQLiteParameter("@DENPYONO", menu))
+                        sqlCommandTax.Parameters.Add(New SQLiteParameter("@DENPYONO", denpyoNo))
                         sqlReadTax = sqlCommandTax.ExecuteReader
 
-                        Dim d As String
+                        Dim d As Integer
 
                         d = 1
 
@@ -626,11 +626,11 @@ Public Class OutputCheck
                         While sqlRead.Read
 
                             flag = False
-                            For Each inner In Excel.NamedRanges
-                                If sqlRead("Detail") = 0 AndAlso sqlRead("CellName") = inner.Name Then
+                            For Each namedRange In wb.NamedRanges
+                                If sqlRead("Detail") = 0 AndAlso sqlRead("CellName") = namedRange.Name Then
                                     flag = True
                                     Exit For
-                                ElseIf sqlRead("Detail") = 1 AndAlso sqlRead("CellName") & 1 = inner.Name Then
+                                ElseIf sqlRead("Detail") = 1 AndAlso sqlRead("CellName") & 1 = namedRange.Name Then
                                     flag = True
                                     Exit For
                                 End If
@@ -648,7 +648,7 @@ Public Class OutputCheck
 
                                     Case "取引日"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             If IsDBNull(sqlReadSei("TradingDay")) = False Then
                                                 Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("TradingDay"), 4) & "年" & Mid(sqlReadSei("TradingDay"), 5, 2) & "月" & Strings.Right(sqlReadSei("TradingDay"), 2) & "日"
@@ -665,7 +665,7 @@ Public Class OutputCheck
 
                                     Case "製品名"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("ProductName")
                                             If IsDBNull(sqlReadSei("SalesTaxRateNo")) = False Then
@@ -688,7 +688,7 @@ Public Class OutputCheck
 
                                     Case "数量"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Quantity")
                                         Else
@@ -701,7 +701,7 @@ Public Class OutputCheck
 
                                     Case "単価"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             If IsDBNull(sqlReadSei("LotUnitPrice")) = False Then
                                                 Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("LotUnitPrice")
@@ -722,7 +722,7 @@ Public Class OutputCheck
 
                                     Case "金額"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Price")
                                         Else
@@ -735,7 +735,7 @@ Public Class OutputCheck
 
                                     Case "取引先会社名"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("CompanyName")
                                         Else
@@ -748,7 +748,7 @@ Public Class OutputCheck
 
                                     Case "取引先担当者名"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Staff")
                                         Else
@@ -761,7 +761,7 @@ Public Class OutputCheck
 
                                     Case "納品No"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("NouhinNo")
                                         Else
@@ -774,7 +774,7 @@ Public Class OutputCheck
 
                                     Case "納品日"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             If IsDBNull(sqlReadSei("NouhinDate")) = False Then
                                                 Wsheet.Cell(sqlRead("CellName").ToString).Value = Strings.Left(sqlReadSei("NouhinDate"), 4) & "年" & Mid(sqlReadSei("NouhinDate"), 5, 2) & "月" & Strings.Right(sqlReadSei("NouhinDate"), 2) & "日"
@@ -791,7 +791,7 @@ Public Class OutputCheck
 
                                     Case "件名"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("Title")
                                         Else
@@ -804,7 +804,7 @@ Public Class OutputCheck
 
                                     Case "備考"
 
-                                        If Integer.Parse(CStr(sqlRead("Detail"))) = 0 Then
+                                        If sqlRead("Detail") = 0 Then
                                             sqlReadSei.Read
                                             ' On the delivery note, 備考 shows the line's LotNo.
                                             Wsheet.Cell(sqlRead("CellName").ToString).Value = sqlReadSei("LotNo")
@@ -950,7 +950,7 @@ Public Class OutputCheck
                         sqlRead.Close()
 
                         fileName = saveFile.FileName
-                        Excel.SaveAs(fileName)
+                        wb.SaveAs(fileName)
                         getOutputList.Add(fileName)
 
                         sqlCommandSei = objConnect.CreateCommand
@@ -958,7 +958,7 @@ Public Class OutputCheck
                         sqlCommandSei.CommandText = "Update DenpyouData 
                                                   Set NouhinPrintDate = @TODAY
                                                   Where DenpyouData.DenpyouNo = @DENPYONO"
-                        sqlCommandSei.Parameters.Add(New SQLiteParameter("@DENPYONO", menu))
+                        sqlCommandSei.Parameters.Add(New SQLiteParameter("@DENPYONO", denpyoNo))
                         sqlCommandSei.Parameters.Add(New SQLiteParameter("@TODAY", Date.Today.Year.ToString("0000") & Date.Today.Month.ToString("00") & Date.Today.Day.ToString("00")))
                         sqlReadSei.Close()
                         sqlReadSei = sqlCommandSei.ExecuteReader
