@@ -499,7 +499,6 @@ Public Class DataDetail
             ' CreateGridLotCmb replaces cb with a new cell on every call. Each row therefore gets
             ' its own lot list, even though cb is declared once outside the loop.
             If CreateGridLotCmb(iProdNo, cb) Then
-                Me.GrdDetail(Me.GrdDetail.Columns("Lot").Index, iloop) = New DataGridViewComboBoxCell()
                 Me.GrdDetail(Me.GrdDetail.Columns("Lot").Index, iloop) = cb
             End If
             ' The saved lot is shown only if it is still listed in LotMaster for this product.
@@ -1170,7 +1169,7 @@ Public Class DataDetail
                 strSQL &= Str(iTargetNo) & ","
 
                 '//課税No
-                strSQL &= CStr(0) & ","
+                strSQL &= "0,"
 
                 '//対象金額
                 If Trim(TxtSub0.Text) <> "" Then
@@ -1233,7 +1232,7 @@ Public Class DataDetail
                 strSQL &= Str(iTargetNo) & ","
 
                 '//課税No
-                strSQL &= CStr(1) & ","
+                strSQL &= "1,"
 
                 '//対象金額
                 If Trim(TxtSub8.Text) <> "" Then
@@ -1301,7 +1300,7 @@ Public Class DataDetail
                 strSQL &= Str(iTargetNo) & ","
 
                 '//課税No
-                strSQL &= CStr(2) & ","
+                strSQL &= "2,"
 
                 '//対象金額
                 If Trim(TxtSub10.Text) <> "" Then
@@ -1336,7 +1335,6 @@ Public Class DataDetail
     End Function
 
     Private Function YmdToDate(ByVal iYmd As Integer) As Date
-        Dim dToDay As Date = DateValue("1989/01/01")
         Dim retDate As Date
 
         ' Zero or a negative value leaves retDate at the default Date value, which stands for no
@@ -1629,8 +1627,6 @@ Public Class DataDetail
     Private Function GetSTRCmbCol(ByRef STRCmbCol As DataGridViewComboBoxColumn) As Boolean
         Dim rSTRCmbCol As DataGridViewComboBoxColumn
         rSTRCmbCol = New DataGridViewComboBoxColumn
-        Dim STRTable As New DataTable("STRTable")
-        STRTable.Columns.Add("SalesTaxRate", GetType(Integer))
 
         ' This needs ds already filled by GetSalesTaxRateMaster, which the Load handler calls
         ' before DetailDisp builds the grid. The cell value is the rate number and the text shown
@@ -1714,7 +1710,6 @@ Public Class DataDetail
         ' which rewrites the guide text and sets gbGridEnter. It is attached again right after.
         RemoveHandler GrdDetail.CellEnter, AddressOf GrdDetail_CellEnter
         If CreateGridLotCmb(iProdCode, cb) Then
-            Me.GrdDetail("Lot", iRow) = New DataGridViewComboBoxCell()
             Me.GrdDetail("Lot", iRow) = cb
         End If
         AddHandler GrdDetail.CellEnter, AddressOf GrdDetail_CellEnter
@@ -1918,13 +1913,13 @@ Public Class DataDetail
 
     End Function
 
-    Private Function IsExistDocNo(ByVal iDecNo As Integer) As Boolean
+    Private Function IsExistDocNo(ByVal iDocNo As Integer) As Boolean
         Dim bRet As Boolean = False
 
         Dim strSQL As String = ""
         strSQL &= "SELECT DenpyouNo"
         strSQL &= "  FROM DenpyouData"
-        strSQL &= " WHERE DenpyouNo = " & Str(iDecNo)
+        strSQL &= " WHERE DenpyouNo = " & Str(iDocNo)
         Dim selectCommand As SQLiteCommand
         selectCommand = dbCommon.objConnect.CreateCommand
         selectCommand.CommandText = strSQL
@@ -1941,17 +1936,13 @@ Public Class DataDetail
     End Function
 
     '取引日
-    Private Sub GrdDetail_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles GrdDetail.CellEnter, GrdDetail.CellEnter
-        Dim dgv As DataGridView = DirectCast(sender, DataGridView)
-        Dim dgvComboBox As New DataGridViewComboBoxCell
+    Private Sub GrdDetail_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles GrdDetail.CellEnter
         Dim iIndex As Integer
-        Dim iRow As Integer
         Dim sMsg As String
         Dim ctrl As Control
 
         '/* Enter
         iIndex = e.ColumnIndex
-        iRow = e.RowIndex
 
         ctrl = sender
         sMsg = GuideCtrl.GetGuideText(
@@ -1964,7 +1955,7 @@ Public Class DataDetail
     End Sub
 
     Private Sub GrdDetail_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) _
-        Handles GrdDetail.CellEndEdit, GrdDetail.CellEndEdit
+        Handles GrdDetail.CellEndEdit
 
         Dim iCol As Integer
         Dim iRow As Integer
@@ -1997,7 +1988,7 @@ Public Class DataDetail
     End Sub
 
     Private Sub GrdDetail_CellParsing(sender As Object, e As DataGridViewCellParsingEventArgs) _
-        Handles GrdDetail.CellParsing, GrdDetail.CellParsing
+        Handles GrdDetail.CellParsing
         '/* 処理概要 /*
         '1)編集対象セルの処理
         '2)編集終了イベント
@@ -2072,7 +2063,6 @@ Public Class DataDetail
 
         Dim cb As DataGridViewComboBoxEditingControl =
             DirectCast(sender, DataGridViewComboBoxEditingControl)
-        Dim DataGridViewComboBoxCell2 As New DataGridViewComboBoxCell
         Dim iRow As Integer
         Dim iCol As Integer
         Dim iProdCode As Integer
