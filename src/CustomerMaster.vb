@@ -36,7 +36,6 @@ Public Class CustomerMaster
         ' CompanyNo column coming before CompanyName and Address in the table, since those
         ' sub-items are added to Items(n).
         For Each Row As DataRow In clientDataSet.Tables("ClientMaster").Rows
-            Dim s As String = String.Empty
 
             '行の各列を参照します
             For Each column As DataColumn In clientDataSet.Tables("ClientMaster").Columns
@@ -65,8 +64,6 @@ Public Class CustomerMaster
 
             Next
             n = n + 1
-            '全ての列が1行でデータを表示します
-            Console.WriteLine(s)
         Next
 
 

@@ -1,9 +1,8 @@
 Imports System.IO
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
 Imports ClosedXML.Excel
 Public Class ExcelCommon
     ''' <summary>
-    ''' 엑셀 파일 열려있는지 체크
+    ''' Excelファイルが開かれているかチェック
     ''' </summary>
     Public Shared Function ExcelUsingCheck(ByVal sFilePath As String) As Boolean
         Dim file As FileInfo = New IO.FileInfo(sFilePath)
@@ -20,7 +19,6 @@ Public Class ExcelCommon
             Catch ex As Exception
                 ' Any rename failure counts as locked, not only a sharing conflict.
                 Result = True
-                Err.Clear()
             End Try
 
         End If
@@ -29,7 +27,7 @@ Public Class ExcelCommon
     End Function
 
     ''' <summary>  
-    ''' 엑셀에서 파일 열기  
+    ''' Excelでファイルを開く  
     ''' </summary>  
     Public Shared Sub ExcelFileOpen(ByVal sFilePath As String)
         Dim objWBook As Object

@@ -2,8 +2,6 @@ Option Compare Text
 Option Strict On
 Option Explicit On
 
-Imports System.Runtime.CompilerServices
-
 ''' <summary>
 ''' Maps a form's Name and a control's TabIndex to help text. Each array is ordered by the TabIndex
 ''' of the controls on that form, so reordering tab stops or strings shifts every tooltip after that

@@ -1,6 +1,5 @@
 Option Compare Text
 Imports System.Data.SQLite
-Imports ClosedXML.Excel
 Public Class MyCompanyMaster
     Dim dataset As DataSet
     Public ds As New DataSet("taxTable")
@@ -30,11 +29,9 @@ Public Class MyCompanyMaster
         dataset = New DataSet
         Dim adapter As New SQLiteDataAdapter("SELECT * FROM MyCompanyMaster ORDER BY MyCompanyName", dbCommon.objConnect)
         adapter.Fill(dataset, "MyCompanyMaster")
-        Dim cntDtlRecno As Integer = 0
         ' With no row the boxes stay blank. With several rows each overwrites the boxes, so the
         ' last one by MyCompanyName wins.
         For Each r As DataRow In dataset.Tables("MyCompanyMaster").Rows
-            Dim listViewLine As String = String.Empty
             For Each column As DataColumn In dataset.Tables("MyCompanyMaster").Columns
                 ' Option Compare Text makes these caption matches case-insensitive.
                 Select Case column.Caption
@@ -93,9 +90,6 @@ Public Class MyCompanyMaster
 
                 End Select
             Next
-
-            cntDtlRecno += 1
-            Console.WriteLine(listViewLine)
         Next
     End Sub
 

@@ -234,7 +234,7 @@ Public Class ProductMaster
             TxtProdNo.Text = LstProdList.SelectedItems(0).Text
             TxtProdName.Text = LstProdList.SelectedItems(0).SubItems(1).Text
             TxtPrice.Text = LstProdList.SelectedItems(0).SubItems(2).Text
-            If LstProdList.SelectedItems(0).SubItems(3).Text IsNot "" Then
+            If LstProdList.SelectedItems(0).SubItems(3).Text <> "" Then
                 Dim txtData As Integer
                 ' The list cell holds the rate, so it is turned back into a number before being
                 ' set as the combo's SelectedValue.
@@ -287,8 +287,8 @@ Public Class ProductMaster
         '明示ルール
         '1.各コントロール Enter動作は「これ」
         'エリア　テキストコントロール　Shift+エンターは前 エンターは次へ　next/last
-        'ボタン(cancer以外) Enterでフォーカスを先頭へ
-        'ボタン(cancer     ) Enterで内容修正なしとしてメインへ戻る
+        'ボタン(cancel以外) Enterでフォーカスを先頭へ
+        'ボタン(cancel     ) Enterで内容修正なしとしてメインへ戻る
 
         If e.KeyCode = Keys.Enter Then
             '原則Enterで次のフォーカスへ
